@@ -1,0 +1,132 @@
+Public Class TAutoUpdateForm
+    Inherits System.Windows.Forms.Form
+
+    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
+
+    Public Sub New()
+        MyBase.New()
+
+        '
+        ' Windows フォーム デザイナ サポートに必要です。
+        '
+        InitializeComponent()
+
+        '
+        ' InitializeComponent() 呼び出しの後で初期化処理を追加します。
+        '
+    End Sub
+
+    Private Sub TAutoUpdateForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        tmrStart.Enabled = True
+    End Sub
+
+    Private Sub tmrStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrStart.Tick
+        Dim strValbevikDownloader As String
+        Dim strValbevikDownloadTempPath As String
+        Dim strDLLoadPath As String
+        Dim strPname As String
+        Dim strArgs() As String
+        Dim wc As New System.Net.WebClient()
+
+        tmrStart.Enabled = False
+        strDLLoadPath = ""
+
+        Try
+            strArgs = System.Environment.GetCommandLineArgs()
+
+            ' 引数の数がおかしい時（たとえば引数がないとき）はやり直し
+            If UBound(strArgs) < 1 Then
+                Me.Close()
+                Exit Sub
+            End If
+
+            strDLLoadPath = strArgs(1)
+
+            strPname = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
+
+            Dim strTempFileFolder As String
+            strTempFileFolder = "C:\Elnozo\TempFiles"
+            If System.IO.Directory.Exists(strTempFileFolder) = False Then
+                System.IO.Directory.CreateDirectory(strTempFileFolder)
+            End If
+            strValbevikDownloader = strTempFileFolder & "\ValbevikDownloader.gz"
+            strValbevikDownloadTempPath = strPname & "\ValbevikDownloader.exe"
+            If System.IO.File.Exists(strValbevikDownloadTempPath) Then
+                Try
+                    System.IO.File.Delete(strValbevikDownloadTempPath)
+                Catch ex As Exception
+
+                End Try
+            End If
+
+            Try
+                wc.DownloadFile(strDLLoadPath, strValbevikDownloader)
+            Catch
+                Dim lngTick As Integer
+
+                lngTick = System.Environment.TickCount()
+                If CreateObject("WScript.Shell").Popup("Download is retried.", 10, "AutoUpdate", MessageBoxButtons.OK) = MsgBoxResult.Ok Then
+                    Dim lngTickNow As Integer
+                    lngTickNow = System.Environment.TickCount()
+                    If (10000 - (lngTickNow - lngTick)) > 0 Then
+                        Sleep(10000 - (lngTickNow - lngTick))
+                    End If
+                End If
+                Try
+                    wc.DownloadFile(strDLLoadPath, strValbevikDownloader)
+                Catch ex2 As Exception
+                    MsgBox("Update is Error" & vbCrLf & vbCrLf & ex2.Message)
+                    Me.Close()
+                    Exit Sub
+                End Try
+            End Try
+
+            Dim classCp As New TCompress
+
+            Dim pby As Byte()
+            Dim Back As String
+            pby = New Byte(10239999) {}
+            Dim bySrc() As Byte = classCp.ReadFileStream(strValbevikDownloader)
+            Dim byPwd(0) As Byte
+            Back = classCp.ShuffleEX(bySrc, byPwd, False, 3)
+            If Back <> "" Then
+                MsgBox("Shuffle Error")
+                classCp = Nothing
+                Me.Close()
+                Exit Sub
+            End If
+            Back = classCp.GZipDecompress(byPwd, pby)
+            If Back <> "" Then
+                MsgBox("Decompress Error")
+                classCp = Nothing
+                Me.Close()
+                Exit Sub
+            End If
+            classCp.WriteFileStream(strValbevikDownloadTempPath, pby)
+            classCp = Nothing
+
+            System.IO.File.Delete(strValbevikDownloader)
+
+            Dim oldPath As String
+            Dim newPath As String
+            oldPath = strPname & "\WelvoVik.exe"
+            newPath = oldPath & Now.ToString(".yyyyMMdd")
+
+            Try
+                System.IO.File.Delete(newPath)
+            Catch ex As Exception
+
+            End Try
+
+            System.IO.File.Move(oldPath, newPath)
+            System.Diagnostics.Process.Start(strValbevikDownloadTempPath)
+
+            Me.Close()
+        Catch ex As Exception
+            MsgBox("AutoUpdate is Error")
+            Me.Close()
+            Exit Sub
+        End Try
+
+    End Sub
+End Class

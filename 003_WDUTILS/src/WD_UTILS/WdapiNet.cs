@@ -1,0 +1,141 @@
+using System;
+using System.Windows.Forms;
+using System.Runtime.InteropServices;
+using wdapi_dotnet;
+using WD_UTILS;
+
+namespace WD_UTILS
+{
+	//
+	//Now using event table
+	//
+	unsafe partial class WdapiNet : IWdapi,IDisposable
+	{
+		private static Control FormSynchronizer;
+		private WDU_MATCH_TABLE[] MatchTable;
+
+		private WDU_EVENT_TABLE EventTable;
+
+		[return: MarshalAs(UnmanagedType.U1)]
+		unsafe private static bool DeviceAttach(IntPtr device, 
+			WDU_DEVICE* deviceInfo, IntPtr pdevctx)
+		{
+			DEVICE_CONTEXT* context = (DEVICE_CONTEXT*)pdevctx.ToPointer();
+			IntPtr* device_hanlde = (IntPtr*)&context->hDev;			
+
+			// A nonzero handle means this context already holds a device, so a second attach is
+			// refused.
+			if (*device_hanlde != IntPtr.Zero)
+			{
+				Module1.bx = DeviceStatusEnum.DS_Opened;//"Device is in use"
+				return false;
+			}
+
+			Module1.bw = true;
+			// Invoke blocks until the attach event has run on the form thread; FormSynchronizer
+			// must be non-null before any callback arrives.
+			FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireAttachEvent));
+
+			*device_hanlde = device;
+			// The handle is stored before setting the interface and cleared again on a nonzero
+			// status, so a later attach is not refused.
+			uint Status = wdu_lib_decl.WDU_SetInterface(*device_hanlde,(uint)context->ucInterfaceNum,(uint)context->ucAlternateSetting);
+			*(uint*)(((byte*)context)+16) = Status;
+			if (0 != Status)
+			{
+				*device_hanlde = IntPtr.Zero;
+				Module1.bx = DeviceStatusEnum.DS_Opened;
+				return false;
+			}
+			else
+			{
+				Module1.bx = DeviceStatusEnum.DS_Openning;
+				// Returns true only when the interface was set.
+				return true;
+			}
+		}
+
+		unsafe private static void DeviceDetach(IntPtr device, IntPtr pdevctx)
+		{
+			void* context = pdevctx.ToPointer();
+			Module1.bw = false;
+
+			// The detach event runs on the form thread before the status is reset and the handle
+			// is cleared.
+			FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireDetachEvent));
+			Module1.bx = DeviceStatusEnum.DS_Opened;
+			*(IntPtr*)(((byte*)context)+8) = IntPtr.Zero;
+		}
+
+		[return: MarshalAs(UnmanagedType.U1)]
+		private static bool PowerChange(IntPtr device, int powerState, IntPtr pdevctx)
+		{
+			Module1.bw = false;
+
+			// A power change clears the attached flag and raises the detach event.
+			FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireDetachEvent));
+			return false;
+		}
+
+		private static int SetInterface(IntPtr device, uint interfaceNum, uint alternateSetting)
+		{
+			return (int)wdapi_dotnet.wdu_lib_decl.WDU_SetInterface(device, interfaceNum, alternateSetting);
+		}
+
+		private void ff()
+		{
+		}
+
+		/// <returns>DeviceStatusEnum</returns>
+		public virtual DeviceStatusEnum GetDeviceStatus()
+		{
+			return Module1.bx;
+		}
+
+		public virtual short GetCurrentPage()
+		{
+			return CurrentPage;
+		}
+
+		public virtual void SetBreakSignal(sbyte value)
+		{
+			BreakSignal = value;
+		}
+
+		public virtual sbyte GetBreakSignal()
+		{
+			return BreakSignal;
+		}
+
+		public virtual uint GetTransmitBytes()
+		{
+			return Module1.cc;
+		}
+
+		public virtual uint GetReceiveBytes()
+		{
+			return Module1.cb;
+		}
+
+		/// <summary>
+		/// Volatile so that a value written on one thread is seen by reads on another without
+		/// locking.
+		/// </summary>
+		private volatile short CurrentPage;
+		private volatile sbyte BreakSignal;
+
+		#region ILEgM[SLL
+
+		protected virtual void Dispose([MarshalAs(UnmanagedType.U1)]
+		bool t)
+		{
+		}
+
+		public void Dispose()
+		{
+			Dispose(true);
+			GC.SuppressFinalize(this);
+		}
+		#endregion
+	}
+}
