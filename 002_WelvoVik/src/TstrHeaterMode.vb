@@ -1,0 +1,5 @@
+Public Class TstrHeaterMode
+
+    Inherits TStructureBase
+
+End Class

@@ -1,0 +1,5 @@
+Public Class TstrIcData
+
+    Inherits TStructureBase
+
+End Class

@@ -1,0 +1,5 @@
+Public Class TstrMemory
+
+    Inherits TStructureBase
+
+End Class

@@ -1,0 +1,5 @@
+Public Class TstrSecretData
+
+    Inherits TStructureBase
+
+End Class

@@ -1,0 +1,5 @@
+Public Class TstrSplicerMode
+
+    Inherits TStructureBase
+
+End Class
