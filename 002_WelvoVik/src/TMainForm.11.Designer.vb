@@ -761,7 +761,7 @@ Partial Public Class TMainForm
         '
         Me.lblVersionNoD.BackColor = System.Drawing.Color.White
         Me.lblVersionNoD.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblVersionNoD.Location = New System.Drawing.Point(240, 70)
+        Me.lblVersionNoD.Location = New System.Drawing.Point(240, 60)
         Me.lblVersionNoD.Name = "lblVersionNoD"
         Me.lblVersionNoD.Size = New System.Drawing.Size(200, 25)
         Me.lblVersionNoD.TabIndex = 2
@@ -771,7 +771,7 @@ Partial Public Class TMainForm
         '
         Me.lblSizeValue.BackColor = System.Drawing.Color.White
         Me.lblSizeValue.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblSizeValue.Location = New System.Drawing.Point(660, 110)
+        Me.lblSizeValue.Location = New System.Drawing.Point(660, 118)
         Me.lblSizeValue.Name = "lblSizeValue"
         Me.lblSizeValue.Size = New System.Drawing.Size(160, 25)
         Me.lblSizeValue.TabIndex = 7
@@ -781,7 +781,7 @@ Partial Public Class TMainForm
         '
         Me.lblDateValue.BackColor = System.Drawing.Color.White
         Me.lblDateValue.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblDateValue.Location = New System.Drawing.Point(450, 110)
+        Me.lblDateValue.Location = New System.Drawing.Point(450, 118)
         Me.lblDateValue.Name = "lblDateValue"
         Me.lblDateValue.Size = New System.Drawing.Size(200, 25)
         Me.lblDateValue.TabIndex = 6
@@ -791,7 +791,7 @@ Partial Public Class TMainForm
         '
         Me.lblVersionValue.BackColor = System.Drawing.Color.White
         Me.lblVersionValue.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblVersionValue.Location = New System.Drawing.Point(240, 110)
+        Me.lblVersionValue.Location = New System.Drawing.Point(240, 118)
         Me.lblVersionValue.Name = "lblVersionValue"
         Me.lblVersionValue.Size = New System.Drawing.Size(200, 25)
         Me.lblVersionValue.TabIndex = 5
@@ -799,7 +799,7 @@ Partial Public Class TMainForm
         '
         'lblSizeHeader
         '
-        Me.lblSizeHeader.Location = New System.Drawing.Point(660, 90)
+        Me.lblSizeHeader.Location = New System.Drawing.Point(660, 95)
         Me.lblSizeHeader.Name = "lblSizeHeader"
         Me.lblSizeHeader.Size = New System.Drawing.Size(160, 20)
         Me.lblSizeHeader.TabIndex = 14
@@ -807,7 +807,7 @@ Partial Public Class TMainForm
         '
         'lblDateHeader
         '
-        Me.lblDateHeader.Location = New System.Drawing.Point(450, 90)
+        Me.lblDateHeader.Location = New System.Drawing.Point(450, 95)
         Me.lblDateHeader.Name = "lblDateHeader"
         Me.lblDateHeader.Size = New System.Drawing.Size(200, 20)
         Me.lblDateHeader.TabIndex = 13
@@ -815,7 +815,7 @@ Partial Public Class TMainForm
         '
         'lblVersionHeader
         '
-        Me.lblVersionHeader.Location = New System.Drawing.Point(240, 90)
+        Me.lblVersionHeader.Location = New System.Drawing.Point(240, 95)
         Me.lblVersionHeader.Name = "lblVersionHeader"
         Me.lblVersionHeader.Size = New System.Drawing.Size(200, 20)
         Me.lblVersionHeader.TabIndex = 12
@@ -835,7 +835,7 @@ Partial Public Class TMainForm
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(20, 70)
+        Me.Label9.Location = New System.Drawing.Point(20, 60)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(200, 25)
         Me.Label9.TabIndex = 15
@@ -867,9 +867,9 @@ Partial Public Class TMainForm
         '
         Me.lblUpdateInformation.BackColor = System.Drawing.Color.White
         Me.lblUpdateInformation.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblUpdateInformation.Location = New System.Drawing.Point(240, 145)
+        Me.lblUpdateInformation.Location = New System.Drawing.Point(240, 150)
         Me.lblUpdateInformation.Name = "lblUpdateInformation"
-        Me.lblUpdateInformation.Size = New System.Drawing.Size(690, 140)
+        Me.lblUpdateInformation.Size = New System.Drawing.Size(690, 135)
         Me.lblUpdateInformation.TabIndex = 8
         '
         'lblStatus
