@@ -83,6 +83,13 @@ Partial Public Class TMainForm
         _tabPageError = New TTabPageManager(tabError)
 
         mWindowTitle = Me.Text
+
+        'USB(スプライサ接続)
+        BitmapInit()
+        UsbSrv = New UsbClassCpp.SelnodorSy045Usb(Me.Handle)
+        AddHandler UsbSrv.Attached, AddressOf UsbSrv_Attached
+        AddHandler UsbSrv.Detached, AddressOf UsbSrv_Detached
+        AddHandler UsbSrv.PowerChanged, AddressOf UsbSrv_PowerChanged
     End Sub
 
     '------------------------------------------------------------
