@@ -1871,6 +1871,25 @@ moji_err:
         Next aryCnt
 
     End Sub
+    ''' <summary>
+    ''' Fills mcCheckItem from an item table, one item in the form strctCheckItem.New parses. An
+    ''' index the table leaves out becomes a plain hidden row (row 999).
+    ''' </summary>
+    Protected Sub SetCheckItems(ByVal pTable() As String)
+        Dim nMax As Integer = 0
+        Dim item As strctCheckItem
+        For Each strItem As String In pTable
+            nMax = Math.Max(nMax, CInt(Split(strItem, "#")(0)))
+        Next
+        ReDim mcCheckItem(nMax)
+        For nIndex As Integer = 0 To nMax
+            mcCheckItem(nIndex) = New strctCheckItem(nIndex & "##0#0#0#1##999#0#0#0#0#######")
+        Next
+        For Each strItem As String In pTable
+            item = New strctCheckItem(strItem)
+            mcCheckItem(item.seq) = item
+        Next
+    End Sub
     Public Sub ClearInitialValue()
         ' Without initial values, fiber names fall back to the fixed list.
         mcInitialValue = Nothing
