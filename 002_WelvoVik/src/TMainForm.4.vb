@@ -330,7 +330,7 @@ Partial Public Class TMainForm
     '                  : MouseEventArgs (e) イベント発生の状態                               '
     '      Return      : なし                                                                '
     ' -------------------------------------------------------------------------------------- '
-    Private Sub fgrConfig_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles fgrUtility.MouseDown, fgrHeaterMode.MouseDown
+    Private Sub fgrConfig_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles fgrUtility.MouseDown, fgrHeaterMode.MouseDown, fgrSpliceMode.MouseDown, fgrMemory.MouseDown
         Dim nModel As Integer
         Dim nIndex As Integer
         Dim strDate As String

@@ -83,6 +83,8 @@ Partial Public Class TMainForm
         _tabPageError = New TTabPageManager(tabError)
 
         mWindowTitle = Me.Text
+        ToolTip1 = New ToolTip(components)
+        btnReadExcelSetting.Visible = True
 
         'USB(スプライサ接続)
         BitmapInit()
@@ -90,6 +92,26 @@ Partial Public Class TMainForm
         AddHandler UsbSrv.Attached, AddressOf UsbSrv_Attached
         AddHandler UsbSrv.Detached, AddressOf UsbSrv_Detached
         AddHandler UsbSrv.PowerChanged, AddressOf UsbSrv_PowerChanged
+    End Sub
+
+    '------------------------------------------------------------
+    '   ボタン・タブページのEnterイベント処理
+    '
+    '    機能　      : フォーカスを得たコントロールの名前をステータスバーとツールチップに出す
+    '------------------------------------------------------------
+    Private Sub Control_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+            btARC.Enter, btHEAT.Enter, btRESET.Enter, btSET.Enter, btSTRM.Enter, btXY.Enter, _
+            btnGetImages.Enter, btnCancelImage.Enter, btnGetSpliceResults.Enter, btnLoadMemoryExcel.Enter, btnSaveExcelMemory.Enter, _
+            btnGetSetting.Enter, btnSendAll.Enter, btnSaveSetting.Enter, btnReadSetting.Enter, btnSaveExcelSetting.Enter, _
+            pgbSpliceMode.Enter, tpgHeater.Enter, tpgOthers.Enter, _
+            btnErrMail01.Enter, btnErrMail02.Enter, btnErrMail03.Enter, btnErrMail04.Enter, _
+            btnErrMail05.Enter, btnErrMail06.Enter, btnErrMail07.Enter, btnErrMail08.Enter, btnGetErrorReport.Enter, _
+            cmdbtnFile.Enter, cmdbtnGetInformation.Enter, cmdbtnUpg.Enter
+        Dim ctl As Control = CType(sender, Control)
+
+        sbrStatus1.ForeColor = mForeColor
+        sbrStatus1.Text = ctl.Text
+        ToolTip1.SetToolTip(ctl, ctl.Text)
     End Sub
 
     '------------------------------------------------------------

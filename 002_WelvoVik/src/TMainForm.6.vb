@@ -36,6 +36,8 @@ Partial Public Class TMainForm
         mErrorInformation = 0
         sbrStatus2.Text = mMSG.Message(54)
         Me.Text = mWindowTitle
+        btnGetSetting.Visible = False
+        btnSendAll.Visible = False
     End Sub
 
     '------------------------------------------------------------
@@ -76,6 +78,8 @@ Partial Public Class TMainForm
             strMsg = "  [ S/N " & Trim(mSerialNo) & " ] "
         End If
         Me.Text = mWindowTitle & "  - " & mModelName(mSpliceModel) & strMsg & " Connected -"
+
+        btnGetSetting.Visible = True
 
         TDialog = New TMessegeDialog
         TDialog.Show(Me)

@@ -8,12 +8,12 @@ Public Class TstrSplicerMode
 
     ' seq#type#start#offset#length#array#values#row#min#max#increment#syosu#name#nameJpn#notedit#title#titleJpn#unit#format
     Private Shared ReadOnly mItemTable() As String = { _
-        "0##0#0#0#1#*SplicerModel*#0#0#0#0#0#####Splice Mode#接続モード##", _
+        "0##0#0#0#1#*SplicerModel*#0#0#0#0#0####Splice Mode#接続モード##", _
         "1#enum#0#256#2#30##1#0#0#0#0#BLANK,AUTO,SM,NZ,DS,MM#BLANK,AUTO,SM,NZ,DS,GI##Fiber Type#ファイバ種類##", _
-        "2#int#2#256#2#30##2#0#0#0#0#####Fiber Count#ファイバ心数##0", _
-        "3#ubyte#4#256#16#30##3#0#0#0#0#####Name#名称##", _
+        "2#int#2#256#2#30##2#0#0#0#0####Fiber Count#ファイバ心数##0", _
+        "3#ubyte#4#256#16#30##3#0#0#0#0####Name#名称##", _
         "7#enum#20#256#2#30##4#0#0#0#0#Core,Clad,Manual#コア,外径,手動##Alignment#調心方法##", _
-        "8#int#22#256#2#30##5#0#200#0#0#####Ecf#Ecf##0", _
+        "8#int#22#256#2#30##5#0#200#0#0####Ecf#Ecf##0", _
         "9#bool#24#256#1#30##6#0#0#0#0#OFF,ON#OFF,ON##Auto Arc Power#自動放電パワー##"}
 
     Public Sub New()

@@ -12,10 +12,10 @@ Public Class TstrUtilityData
   ' seq#type#start#offset#length#array#values#row#min#max#increment#syosu#name#nameJpn#notedit#title#titleJpn#unit#format
   ' Item 60 is the row that names the AC and Battery columns of the items after it.
   Private Shared ReadOnly mItemTable() As String = { _
-    "0##0#0#0#1#*SplicerModel*#0#0#0#0#0#####Other Settings#その他の設定##", _
+    "0##0#0#0#1#*SplicerModel*#0#0#0#0#0####Other Settings#その他の設定##", _
     "1#enum#0#0#2#1##1#0#16#0#0#ENGLISH#英語##Language#言語##", _
-    "2#date#2#0#6#1##2#0#0#0#0#####Password Boot Lock From#パスワードロック開始日##", _
-    "60##0#0#0#2##3#0#0#0#0#####Power Supply#電源##", _
+    "2#date#2#0#6#1##2#0#0#0#0####Password Boot Lock From#パスワードロック開始日##", _
+    "60##0#0#0#2##3#0#0#0#0####Power Supply#電源##", _
     "61#int#8#2#2#2##4#0#60#0#0#OFF#OFF##Auto Power Off#オートパワーオフ#min#0"}
 
   Public Sub New()

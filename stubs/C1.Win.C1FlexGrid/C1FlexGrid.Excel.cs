@@ -17,7 +17,7 @@ namespace C1.Win.C1FlexGrid
             return names;
         }
 
-        /// <summary>Fills the grid with the sheet, sized to it; a sheet the workbook lacks throws.</summary>
+        /// <summary>Fills the grid with the sheet, sized to it (keeping the fixed rows and columns); a sheet the workbook lacks throws.</summary>
         public void LoadExcel(string fileName, string sheetName, FileFlags flags)
         {
             ISheet sheet = OpenWorkbook(fileName).GetSheet(sheetName);
@@ -30,7 +30,7 @@ namespace C1.Win.C1FlexGrid
                 IRow row = sheet.GetRow(r);
                 if (row != null) cols = Math.Max(cols, row.LastCellNum);
             }
-            ResizeCells(rows + rowOffset, cols + colOffset);
+            ResizeCells(Math.Max(rows + rowOffset, Rows.Fixed), Math.Max(cols + colOffset, Cols.Fixed));
             Clear();
             for (int r = 0; r < rows; r++)
             {

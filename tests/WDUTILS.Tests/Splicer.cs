@@ -26,7 +26,8 @@ public sealed class Splicer : IDisposable
     public void PlugIn()
     {
         string exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SplicerDevice.exe");
-        process = Process.Start(new ProcessStartInfo("mono", "\"" + exe + "\" \"" + Folder + "\" " + port) { UseShellExecute = false });
+        process = Process.Start(new ProcessStartInfo("mono", "\"" + exe + "\" \"" + Folder + "\" " + port) { UseShellExecute = false, RedirectStandardOutput = true });
+        process.BeginOutputReadLine();
         WaitFor(() => File.Exists(Path.Combine(Folder, "listening")));
     }
 

@@ -23,7 +23,8 @@ Public NotInheritable Class Splicer
 
     Public Sub PlugIn()
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SplicerDevice.exe")
-        mProcess = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & Folder & """ " & mPort) With {.UseShellExecute = False})
+        mProcess = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & Folder & """ " & mPort) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        mProcess.BeginOutputReadLine()
         WaitFor(Function() File.Exists(Path.Combine(Folder, "listening")))
     End Sub
 
@@ -46,6 +47,23 @@ Public NotInheritable Class Splicer
         Next
         File.WriteAllBytes(Path.Combine(Folder, "K18.bin"), reply)
     End Sub
+
+    ''' <summary>The reply the stand-in gives to data key (a file of its folder).</summary>
+    Public Sub Put(ByVal key As String, ByVal data As Byte())
+        File.WriteAllBytes(Path.Combine(Folder, key & ".bin"), data)
+    End Sub
+
+    Public Function Received(ByVal key As String) As Byte()
+        Return File.ReadAllBytes(Path.Combine(Folder, key & ".received"))
+    End Function
+
+    ''' <summary>Starts the main form as the program does and waits for it to identify the splicer.</summary>
+    Public Function ConnectedForm() As WelvoVik.TMainForm
+        Dim frm As WelvoVik.TMainForm = WelvoVik.My.MyProject.Forms.TMainForm
+        frm.Show()
+        Assert.True(WaitFor(Function() frm.Text.Contains("Connected")))
+        Return frm
+    End Function
 
     ''' <summary>Pumps this thread's messages (the USB events and timers come through them) until done() or the timeout.</summary>
     Public Shared Function WaitFor(ByVal done As Func(Of Boolean), Optional ByVal milliseconds As Integer = 10000) As Boolean
