@@ -98,4 +98,25 @@ Public Class SettingsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EditingShowsNamesAndOffAndAClickBringsTheDateBack()
+        Dim grid As C1FlexGrid = mForm.fgrUtility
+        mForm.tabSetting.SelectedTab = mForm.tpgOthers
+        grid.Select(4, 3)
+        grid.StartEditing()
+        grid.Editor.Text = "0"
+        grid.FinishEditing(True)
+        Assert.Equal("OFF", grid(4, 3))
+
+        grid.Select(2, 3)
+        grid.StartEditing()
+        grid.Editor.Text = "2007/05/01"
+        grid.FinishEditing(True)
+        Assert.Equal("OFF", grid(2, 3))
+        GetType(WelvoVik.TMainForm).GetMethod("fgrConfig_MouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+            .Invoke(mForm, {grid, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        Assert.Equal("2024/04/15", grid(2, 3))
+    End Sub
+
 End Class
+
