@@ -38,6 +38,7 @@ Partial Public Class TMainForm
         Me.Text = mWindowTitle
         btnGetSetting.Visible = False
         btnSendAll.Visible = False
+        pnlMenuImage.Visible = False
     End Sub
 
     '------------------------------------------------------------
@@ -80,6 +81,7 @@ Partial Public Class TMainForm
         Me.Text = mWindowTitle & "  - " & mModelName(mSpliceModel) & strMsg & " Connected -"
 
         btnGetSetting.Visible = True
+        pnlMenuImage.Visible = True
 
         TDialog = New TMessegeDialog
         TDialog.Show(Me)
