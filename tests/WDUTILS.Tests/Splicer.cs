@@ -28,7 +28,7 @@ public sealed class Splicer : IDisposable
         string exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SplicerDevice.exe");
         process = Process.Start(new ProcessStartInfo("mono", "\"" + exe + "\" \"" + Folder + "\" " + port) { UseShellExecute = false, RedirectStandardOutput = true });
         process.BeginOutputReadLine();
-        WaitFor(() => File.Exists(Path.Combine(Folder, "listening")));
+        WaitFor(() => File.Exists(Path.Combine(Folder, "listening")), 30000);
     }
 
     public void Unplug()

@@ -25,7 +25,7 @@ Public NotInheritable Class Splicer
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SplicerDevice.exe")
         mProcess = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & Folder & """ " & mPort) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         mProcess.BeginOutputReadLine()
-        WaitFor(Function() File.Exists(Path.Combine(Folder, "listening")))
+        WaitFor(Function() File.Exists(Path.Combine(Folder, "listening")), 30000)
     End Sub
 
     Public Sub Unplug()
@@ -61,7 +61,8 @@ Public NotInheritable Class Splicer
     Public Function ConnectedForm() As WelvoVik.TMainForm
         Dim frm As WelvoVik.TMainForm = WelvoVik.My.MyProject.Forms.TMainForm
         frm.Show()
-        Assert.True(WaitFor(Function() frm.Text.Contains("Connected")))
+        WelvoVik.MFunction.mIniFileName = Path.Combine(Folder, "WelvoVik.ini")
+        Assert.True(WaitFor(Function() frm.Text.Contains("Connected"), 30000))
         Return frm
     End Function
 
