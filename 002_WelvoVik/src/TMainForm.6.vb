@@ -52,7 +52,9 @@ Partial Public Class TMainForm
     '   フォーム終了時、USBドライバを解放する
     '------------------------------------------------------------
     Private Sub TMainForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        tmrModelCheck.Enabled = False
         If UsbSrv IsNot Nothing Then UsbSrv.UninitDriver()
+        UsbDriveAttached = False
     End Sub
 
     '------------------------------------------------------------

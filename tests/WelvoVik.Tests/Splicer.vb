@@ -11,6 +11,7 @@ Public NotInheritable Class Splicer
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "splicer-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly mPort As Integer
     Private mProcess As Process
+    Private ReadOnly mLog As New Concurrent.ConcurrentQueue(Of String)
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
@@ -24,6 +25,7 @@ Public NotInheritable Class Splicer
     Public Sub PlugIn()
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SplicerDevice.exe")
         mProcess = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & Folder & """ " & mPort) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        AddHandler mProcess.OutputDataReceived, Sub(o, e) mLog.Enqueue(e.Data)
         mProcess.BeginOutputReadLine()
         WaitFor(Function() File.Exists(Path.Combine(Folder, "listening")), 30000)
     End Sub
@@ -62,7 +64,12 @@ Public NotInheritable Class Splicer
         Dim frm As WelvoVik.TMainForm = WelvoVik.My.MyProject.Forms.TMainForm
         frm.Show()
         WelvoVik.MFunction.mIniFileName = Path.Combine(Folder, "WelvoVik.ini")
-        Assert.True(WaitFor(Function() frm.Text.Contains("Connected"), 30000))
+        If Not WaitFor(Function() frm.Text.Contains("Connected"), 30000) Then
+            ' A constructor that fails gets no Dispose: leave nothing running for the next test.
+            frm.Close()
+            Dispose()
+            Assert.True(False, "The form did not identify the splicer: " & frm.Text & " / " & String.Join(" | ", mLog))
+        End If
         Return frm
     End Function
 
