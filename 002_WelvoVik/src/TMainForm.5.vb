@@ -27,6 +27,7 @@ Partial Public Class TMainForm
         mSettingFileFolder = GetFolderSetting("SettingFolder", IO.Path.Combine(strDataFolder, "Settings"))
         mMotFileFolder = GetFolderSetting("FirmwareFolder", IO.Path.Combine(strDataFolder, "Firmware"))
         mTempFileFolder = GetFolderSetting("TempFolder", IO.Path.Combine(strDataFolder, "Temp"))
+        mcUpdateInformation = GetIniFile("Setting", "UpdateInformation", "", mIniFileName)
 
         '言語とメッセージ
         mLanguage = GetIniFile("Setting", "Language", "ENG", mIniFileName)
@@ -84,6 +85,11 @@ Partial Public Class TMainForm
 
         mWindowTitle = Me.Text
         ToolTip1 = New ToolTip(components)
+        'アップデート情報の確認(失敗したら3回まで再試行)
+        If mcUpdateInformation <> "" Then
+            mNetworkWaitCount = 3
+            tmrUpdateCheck.Enabled = True
+        End If
         btnReadExcelSetting.Visible = True
 
         'USB(スプライサ接続)

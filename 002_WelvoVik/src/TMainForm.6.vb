@@ -76,6 +76,8 @@ Partial Public Class TMainForm
         End If
 
         mDataSpliceModel = mSpliceModel
+        mModelCode = mModelName(mSpliceModel)
+        lblVersionNoD.Text = mVersionNo
         strMsg = ""
         If Trim(mSerialNo) <> "" Then
             strMsg = "  [ S/N " & Trim(mSerialNo) & " ] "

@@ -131,12 +131,19 @@ namespace wdapi_dotnet
                     {
                         IntPtr hDevice = NewHandle(device);
                         WDU_DEVICE info = new WDU_DEVICE { idVendor = driver.Match.wVendorId, idProduct = driver.Match.wProductId };
-                        if (driver.Events.pfDeviceAttach(hDevice, &info, driver.Events.pUserData))
+                        try
                         {
-                            driver.Current = device;
-                            device.Client.Client.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.KeepAlive, true);
-                            while (!driver.Stop && IsConnected(device)) Thread.Sleep(500);
-                            if (!driver.Stop) driver.Events.pfDeviceDetach(hDevice, driver.Events.pUserData);
+                            if (driver.Events.pfDeviceAttach(hDevice, &info, driver.Events.pUserData))
+                            {
+                                driver.Current = device;
+                                while (!driver.Stop && IsConnected(device)) Thread.Sleep(500);
+                                if (!driver.Stop) driver.Events.pfDeviceDetach(hDevice, driver.Events.pUserData);
+                                driver.Current = null;
+                            }
+                        }
+                        catch (Exception)
+                        {
+                            // A callback that fails leaves the device unplugged; the next check tries again.
                             driver.Current = null;
                         }
                         Forget(hDevice);
@@ -155,13 +162,7 @@ namespace wdapi_dotnet
             TcpClient client = new TcpClient();
             try
             {
-                IAsyncResult pending = client.BeginConnect(host, port, null, null);
-                if (!pending.AsyncWaitHandle.WaitOne(500) || !client.Connected)
-                {
-                    client.Close();
-                    return null;
-                }
-                client.EndConnect(pending);
+                client.Connect(host, port);
                 client.NoDelay = true;
                 return new Device { Client = client, Stream = client.GetStream() };
             }

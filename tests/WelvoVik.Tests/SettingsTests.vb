@@ -9,21 +9,25 @@ Public Class SettingsTests
     Implements IDisposable
 
     Private ReadOnly mSplicer As New Splicer
-    Private ReadOnly mForm As WelvoVik.TMainForm
+    Private mForm As WelvoVik.TMainForm
 
     Public Sub New()
-        mSplicer.Identity(2, "01.10", "SN1234567")
-        SettingsData.Load(mSplicer)
-        mSplicer.PlugIn()
-        mForm = mSplicer.ConnectedForm()
-        WelvoVik.MFunction.mSettingFileFolder = mSplicer.Folder
-        mForm.tabMain.SelectedTab = mForm.tabSettings
-        mForm.btnGetSetting.PerformClick()
+        Ui.Run(Sub()
+            mSplicer.Identity(2, "01.10", "SN1234567")
+            SettingsData.Load(mSplicer)
+            mSplicer.PlugIn()
+            mForm = mSplicer.ConnectedForm()
+            WelvoVik.MFunction.mSettingFileFolder = mSplicer.Folder
+            mForm.tabMain.SelectedTab = mForm.tabSettings
+            mForm.btnGetSetting.PerformClick()
+               End Sub)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        mForm.Close()
-        mSplicer.Dispose()
+        Ui.Run(Sub()
+            mForm.Close()
+            mSplicer.Dispose()
+               End Sub)
     End Sub
 
     Private Function Values() As String()
@@ -35,87 +39,97 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub ReceiveShowsTheSplicerSettings()
-        Assert.Equal(Expected, Values())
-        Assert.Equal("VALBEVIK18S", mForm.fgrUtility(0, 3))
-        Assert.True(mForm.btnSendAll.Visible)
+        Ui.Run(Sub()
+            Assert.Equal(Expected, Values())
+            Assert.Equal("VALBEVIK18S", mForm.fgrUtility(0, 3))
+            Assert.True(mForm.btnSendAll.Visible)
+               End Sub)
     End Sub
 
     <Fact>
     Public Sub SendWritesTheEditedValues()
-        mForm.fgrSpliceMode(5, 3) = "150"
-        mForm.fgrSpliceMode(1, 4) = "AUTO"
-        Using answers As New Dialogs("Yes", "OK")
-            mForm.btnSendAll.PerformClick()
-            Assert.Equal("Completed", answers.Messages.Last())
-        End Using
-        Dim sent() As Byte = mSplicer.Received("K03")
-        Dim original() As Byte = File.ReadAllBytes(Path.Combine(mSplicer.Folder, "K03.bin"))
-        Assert.Equal({0, 150}, {sent(22), sent(23)})
-        Assert.Equal({0, 1}, {sent(256), sent(257)})
-        sent(23) = original(23) : sent(257) = original(257)
-        Assert.Equal(original, sent)
-        Assert.Equal(File.ReadAllBytes(Path.Combine(mSplicer.Folder, "K05.bin")), mSplicer.Received("K05"))
-        Assert.Equal(File.ReadAllBytes(Path.Combine(mSplicer.Folder, "K04.bin")), mSplicer.Received("K04"))
+        Ui.Run(Sub()
+            mForm.fgrSpliceMode(5, 3) = "150"
+            mForm.fgrSpliceMode(1, 4) = "AUTO"
+            Using answers As New Dialogs("Yes", "OK")
+                mForm.btnSendAll.PerformClick()
+                Assert.Equal("Completed", answers.Messages.Last())
+            End Using
+            Dim sent() As Byte = mSplicer.Received("K03")
+            Dim original() As Byte = File.ReadAllBytes(Path.Combine(mSplicer.Folder, "K03.bin"))
+            Assert.Equal({0, 150}, {sent(22), sent(23)})
+            Assert.Equal({0, 1}, {sent(256), sent(257)})
+            sent(23) = original(23) : sent(257) = original(257)
+            Assert.Equal(original, sent)
+            Assert.Equal(File.ReadAllBytes(Path.Combine(mSplicer.Folder, "K05.bin")), mSplicer.Received("K05"))
+            Assert.Equal(File.ReadAllBytes(Path.Combine(mSplicer.Folder, "K04.bin")), mSplicer.Received("K04"))
+               End Sub)
     End Sub
 
     <Fact>
     Public Sub SaveFileThenLoadFileBringsTheValuesBack()
-        Using New Dialogs("settings.dat", "OK")
-            mForm.btnSaveSetting.PerformClick()
-        End Using
-        Assert.StartsWith("FSMDC", Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(mSplicer.Folder, "settings.dat")), 0, 5))
-        mForm.fgrSpliceMode(3, 4) = "Changed"
-        mForm.fgrUtility(4, 4) = "9"
-        Using New Dialogs("settings.dat")
-            mForm.btnReadSetting.PerformClick()
-        End Using
-        Assert.Equal(Expected, Values())
+        Ui.Run(Sub()
+            Using New Dialogs("settings.dat", "OK")
+                mForm.btnSaveSetting.PerformClick()
+            End Using
+            Assert.StartsWith("FSMDC", Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(mSplicer.Folder, "settings.dat")), 0, 5))
+            mForm.fgrSpliceMode(3, 4) = "Changed"
+            mForm.fgrUtility(4, 4) = "9"
+            Using New Dialogs("settings.dat")
+                mForm.btnReadSetting.PerformClick()
+            End Using
+            Assert.Equal(Expected, Values())
+               End Sub)
     End Sub
 
     <Fact>
     Public Sub ExportThenLoadExcelBringsTheValuesBackAndChecksTheModel()
-        Dim book As String = Path.Combine(mSplicer.Folder, "settings.xls")
-        Using New Dialogs("settings.xls", "OK")
-            mForm.btnSaveExcelSetting.PerformClick()
-        End Using
-        Using grid As New C1FlexGrid
-            Assert.Equal({"SpliceMode", "Utility", "HeaterMode", "Memory1"}, grid.LoadExcelSheetNames(book))
-        End Using
-        mForm.fgrSpliceMode(3, 4) = "Changed"
-        Using New Dialogs("settings.xls")
-            mForm.btnReadExcelSetting.PerformClick()
-        End Using
-        Assert.Equal(Expected, Values())
+        Ui.Run(Sub()
+            Dim book As String = Path.Combine(mSplicer.Folder, "settings.xls")
+            Using New Dialogs("settings.xls", "OK")
+                mForm.btnSaveExcelSetting.PerformClick()
+            End Using
+            Using grid As New C1FlexGrid
+                Assert.Equal({"SpliceMode", "Utility", "HeaterMode", "Memory1"}, grid.LoadExcelSheetNames(book))
+            End Using
+            mForm.fgrSpliceMode(3, 4) = "Changed"
+            Using New Dialogs("settings.xls")
+                mForm.btnReadExcelSetting.PerformClick()
+            End Using
+            Assert.Equal(Expected, Values())
 
-        Using grid As New C1FlexGrid
-            grid.LoadExcel(book, "Utility", FileFlags.IncludeFixedCells)
-            grid(0, 3) = "VALBEVIK60S"
-            grid.SaveExcel(book, "Utility", FileFlags.IncludeFixedCells)
-        End Using
-        Using answers As New Dialogs("settings.xls", "OK")
-            mForm.btnReadExcelSetting.PerformClick()
-            Assert.Equal({"Data format error"}, answers.Messages.ToArray())
-        End Using
+            Using grid As New C1FlexGrid
+                grid.LoadExcel(book, "Utility", FileFlags.IncludeFixedCells)
+                grid(0, 3) = "VALBEVIK60S"
+                grid.SaveExcel(book, "Utility", FileFlags.IncludeFixedCells)
+            End Using
+            Using answers As New Dialogs("settings.xls", "OK")
+                mForm.btnReadExcelSetting.PerformClick()
+                Assert.Equal({"Data format error"}, answers.Messages.ToArray())
+            End Using
+               End Sub)
     End Sub
 
     <Fact>
     Public Sub EditingShowsNamesAndOffAndAClickBringsTheDateBack()
-        Dim grid As C1FlexGrid = mForm.fgrUtility
-        mForm.tabSetting.SelectedTab = mForm.tpgOthers
-        grid.Select(4, 3)
-        grid.StartEditing()
-        grid.Editor.Text = "0"
-        grid.FinishEditing(True)
-        Assert.Equal("OFF", grid(4, 3))
+        Ui.Run(Sub()
+            Dim grid As C1FlexGrid = mForm.fgrUtility
+            mForm.tabSetting.SelectedTab = mForm.tpgOthers
+            grid.Select(4, 3)
+            grid.StartEditing()
+            grid.Editor.Text = "0"
+            grid.FinishEditing(True)
+            Assert.Equal("OFF", grid(4, 3))
 
-        grid.Select(2, 3)
-        grid.StartEditing()
-        grid.Editor.Text = "2007/05/01"
-        grid.FinishEditing(True)
-        Assert.Equal("OFF", grid(2, 3))
-        GetType(WelvoVik.TMainForm).GetMethod("fgrConfig_MouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
-            .Invoke(mForm, {grid, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
-        Assert.Equal("2024/04/15", grid(2, 3))
+            grid.Select(2, 3)
+            grid.StartEditing()
+            grid.Editor.Text = "2007/05/01"
+            grid.FinishEditing(True)
+            Assert.Equal("OFF", grid(2, 3))
+            GetType(WelvoVik.TMainForm).GetMethod("fgrConfig_MouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+                .Invoke(mForm, {grid, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+            Assert.Equal("2024/04/15", grid(2, 3))
+               End Sub)
     End Sub
 
 End Class

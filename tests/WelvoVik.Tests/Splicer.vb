@@ -66,9 +66,10 @@ Public NotInheritable Class Splicer
         WelvoVik.MFunction.mIniFileName = Path.Combine(Folder, "WelvoVik.ini")
         If Not WaitFor(Function() frm.Text.Contains("Connected"), 30000) Then
             ' A constructor that fails gets no Dispose: leave nothing running for the next test.
+            Dim msg As String = "The form did not identify the splicer: " & frm.Text & " / " & String.Join(" | ", mLog)
             frm.Close()
             Dispose()
-            Assert.True(False, "The form did not identify the splicer: " & frm.Text & " / " & String.Join(" | ", mLog))
+            Assert.True(False, msg)
         End If
         Return frm
     End Function
@@ -86,7 +87,7 @@ Public NotInheritable Class Splicer
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Unplug()
-        Directory.Delete(Folder, True)
+        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
     End Sub
 
 End Class

@@ -53,18 +53,16 @@ namespace WD_UTILS
         }
 
         /// <summary>
-        /// Starts the driver for the window <paramref name="handle"/>: its thread runs the attach
-        /// and detach events. Without a window a hidden control of the calling thread does. The
-        /// byte counts start again from 0.
+        /// Starts the driver for the window <paramref name="handle"/>, called on the window's
+        /// thread: that thread runs the attach and detach events. The byte counts start again
+        /// from 0.
         /// </summary>
         public virtual uint InitDriver(IntPtr handle)
         {
-            FormSynchronizer = Control.FromHandle(handle);
-            if (FormSynchronizer == null)
-            {
-                FormSynchronizer = new Control();
-                IntPtr created = FormSynchronizer.Handle;
-            }
+            // A control of the calling thread (the window's) runs the events there; it is made
+            // here rather than looked up, since a window handle can name a window already gone.
+            FormSynchronizer = new Control();
+            IntPtr created = FormSynchronizer.Handle;
             Context = (DEVICE_CONTEXT*)Marshal.AllocHGlobal(sizeof(DEVICE_CONTEXT));
             *Context = new DEVICE_CONTEXT();
             MatchTable = new WDU_MATCH_TABLE[] { new WDU_MATCH_TABLE { wVendorId = VENDOR_ID, wProductId = PRODUCT_ID } };
@@ -91,6 +89,8 @@ namespace WD_UTILS
                 Marshal.FreeHGlobal((IntPtr)Context);
             Context = null;
             Module1.bx = DeviceStatusEnum.DS_Closed;
+            if (FormSynchronizer != null)
+                FormSynchronizer.Dispose();
         }
 
         public virtual int ResetDevice()
