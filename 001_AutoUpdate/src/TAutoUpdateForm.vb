@@ -45,7 +45,7 @@ Public Class TAutoUpdateForm
             strPname = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
 
             Dim strTempFileFolder As String
-            strTempFileFolder = "C:\Elnozo\TempFiles"
+            strTempFileFolder = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "Elnozo", "TempFiles")
             If System.IO.Directory.Exists(strTempFileFolder) = False Then
                 System.IO.Directory.CreateDirectory(strTempFileFolder)
             End If
