@@ -14,28 +14,13 @@ Partial Public Class TMainForm
     '                : 2) 接続モード・加熱モード・その他の設定を読み、グリッドに表示する
     '------------------------------------------------------------
     Private Sub btnGetSetting_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGetSetting.Click
-        Dim nRet As Integer
-
         Me.Cursor = Cursors.WaitCursor
 
         'コードテーブル
-        nRet = MSplicerFunc.GetMSS_Init(mMSS.mIniBuffer)
-        If nRet < 0 Then
+        If ReadCodeTable(mMSS, MSplicerFunc.GetMSS_Init(mMSS.mIniBuffer), 3, 2, 1) OrElse _
+           ReadCodeTable(mMSH, MSplicerFunc.GetMSH_Init(mMSH.mIniBuffer), 2, 0, 2) Then
             Me.Cursor = Cursors.Default
             Exit Sub
-        End If
-        If nRet > 0 Then
-            mMSS.CreateCodeTable(1, 3, 2, nRet, mMSS.mIniBuffer)
-            mMSS.SaveCodeTableFile(mSpliceModel, mVersionNo, 1, 1, mIniFileName)
-        End If
-        nRet = MSplicerFunc.GetMSH_Init(mMSH.mIniBuffer)
-        If nRet < 0 Then
-            Me.Cursor = Cursors.Default
-            Exit Sub
-        End If
-        If nRet > 0 Then
-            mMSH.CreateCodeTable(1, 2, 0, nRet, mMSH.mIniBuffer)
-            mMSH.SaveCodeTableFile(mSpliceModel, mVersionNo, 2, 1, mIniFileName)
         End If
 
         '設定
@@ -55,6 +40,19 @@ Partial Public Class TMainForm
         btnSaveExcelSetting.Visible = True
         Me.Cursor = Cursors.Default
     End Sub
+
+    '------------------------------------------------------------
+    '   読んだコードテーブル(pCount件)を構造体に作り、INIに保存する (True=読めなかった)
+    '------------------------------------------------------------
+    Private Function ReadCodeTable(ByVal pStruct As TStructureBase, ByVal pCount As Integer, ByVal pNameIndex As Integer, _
+                                   ByVal pFiberCount As Integer, ByVal pCodeType As Integer) As Boolean
+        If pCount < 0 Then Return True
+        If pCount > 0 Then
+            pStruct.CreateCodeTable(1, pNameIndex, pFiberCount, pCount, pStruct.mIniBuffer)
+            pStruct.SaveCodeTableFile(mSpliceModel, mVersionNo, pCodeType, 1, mIniFileName)
+        End If
+        Return False
+    End Function
 
     '------------------------------------------------------------
     '   構造体のバッファを変換してグリッドに表示する (True=失敗)

@@ -1872,12 +1872,29 @@ moji_err:
 
     End Sub
     ''' <summary>
-    ''' Fills mcCheckItem from an item table, one item in the form strctCheckItem.New parses. An
-    ''' index the table leaves out becomes a plain hidden row (row 999).
+    ''' Sets up a table as TstrEccMap does: the grid widths, a buffer of pBufferSize bytes and
+    ''' pColumns value columns. Then fills mcCheckItem from pTable, one item in the form
+    ''' strctCheckItem.New parses (an index the table leaves out becomes a plain hidden row,
+    ''' row 999), and runs InitCheckItem.
     ''' </summary>
-    Protected Sub SetCheckItems(ByVal pTable() As String)
+    Protected Sub SetUpTable(ByVal pTitleWidth As Integer, ByVal pUnitWidth As Integer, ByVal pItemWidth As Integer, _
+                             ByVal pBufferSize As Integer, ByVal pColumns As Integer, ByVal pTable() As String)
         Dim nMax As Integer = 0
         Dim item As strctCheckItem
+
+        Me.mTitleWidth = pTitleWidth
+        Me.mUnitWidth = pUnitWidth
+        Me.mItemWidth = pItemWidth
+        Me.mBufferSize = pBufferSize
+        ReDim Me.mBuffer(Me.mBufferSize - 1)
+        Me.mUpdownReadOnly = False
+        ReDim Me.mModeSetting(0, 0)
+        ReDim Me.mColMode(pColumns - 1)
+        Me.mModelFieldNo = -99
+        Me.mDefaultMode = 0
+        Me.mModeSetting(0, 0) = ""
+        Me.mGetData = False
+
         For Each strItem As String In pTable
             nMax = Math.Max(nMax, CInt(Split(strItem, "#")(0)))
         Next
@@ -1889,6 +1906,7 @@ moji_err:
             item = New strctCheckItem(strItem)
             mcCheckItem(item.seq) = item
         Next
+        InitCheckItem()
     End Sub
     Public Sub ClearInitialValue()
         ' Without initial values, fiber names fall back to the fixed list.

@@ -18,24 +18,9 @@ Public Class TstrFluidData
         "4#int#142#30#2#8##4#0#0#0#0####Image No.#画像番号##0"}
 
     Public Sub New()
-
-        Me.mTitleWidth = 100
-        Me.mUnitWidth = 30
-        Me.mItemWidth = 80
-        Me.mBufferSize = 132 + 30 * 8
-        ReDim Me.mBuffer(Me.mBufferSize - 1)
-        Me.mUpdownReadOnly = False
-        ReDim Me.mModeSetting(0, 0)
-        ReDim Me.mColMode(7)
-        Me.mModelFieldNo = -99
-        Me.mDefaultMode = 0
-        Me.mModeSetting(0, 0) = ""
-        Me.mGetData = False
-        SetCheckItems(mItemTable)
-        InitCheckItem()
+        SetUpTable(100, 30, 80, 132 + 30 * 8, 8, mItemTable)
         ' One image is the X view then the Y view, 320 x 240 pixels at 4 bits each.
         Me.mImageSize = 76800
         ReDim Me.mImageBuffer(Me.mImageSize * 8 - 1)
-
     End Sub
 End Class

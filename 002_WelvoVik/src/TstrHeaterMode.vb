@@ -14,22 +14,7 @@ Public Class TstrHeaterMode
         "3#int#18#128#2#10##3#0#999#0#0####Heating Time#加熱時間#s#0"}
 
     Public Sub New()
-
-        Me.mTitleWidth = 160
-        Me.mUnitWidth = 40
-        Me.mItemWidth = 80
-        Me.mBufferSize = 10 * 128
-        ReDim Me.mBuffer(Me.mBufferSize - 1)
+        SetUpTable(160, 40, 80, 10 * 128, 10, mItemTable)
         ReDim Me.mIniBuffer(Me.mBufferSize - 1)
-        Me.mUpdownReadOnly = False
-        ReDim Me.mModeSetting(0, 0)
-        ReDim Me.mColMode(9)
-        Me.mModelFieldNo = -99
-        Me.mDefaultMode = 0
-        Me.mModeSetting(0, 0) = ""
-        Me.mGetData = False
-        SetCheckItems(mItemTable)
-        InitCheckItem()
-
     End Sub
 End Class

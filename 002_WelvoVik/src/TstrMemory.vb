@@ -14,21 +14,7 @@ Public Class TstrMemory
         "115#int#8#478#2#2000##3#0#0#0#2####Estimated Loss#推定ロス#dB#0.00"}
 
     Public Sub New()
-
-        Me.mTitleWidth = 160
-        Me.mUnitWidth = 40
-        Me.mItemWidth = 130
-        Me.mBufferSize = 95600 * 10
-        ReDim Me.mBuffer(Me.mBufferSize - 1)
+        SetUpTable(160, 40, 130, 95600 * 10, 2000, mItemTable)
         Me.mUpdownReadOnly = True
-        ReDim Me.mModeSetting(0, 0)
-        ReDim Me.mColMode(1999)
-        Me.mModelFieldNo = -99
-        Me.mDefaultMode = 0
-        Me.mModeSetting(0, 0) = ""
-        Me.mGetData = False
-        SetCheckItems(mItemTable)
-        InitCheckItem()
-
     End Sub
 End Class

@@ -17,22 +17,7 @@ Public Class TstrSplicerMode
         "9#bool#24#256#1#30##6#0#0#0#0#OFF,ON#OFF,ON##Auto Arc Power#自動放電パワー##"}
 
     Public Sub New()
-
-        Me.mTitleWidth = 160
-        Me.mUnitWidth = 40
-        Me.mItemWidth = 80
-        Me.mBufferSize = 30 * 256
-        ReDim Me.mBuffer(Me.mBufferSize - 1)
+        SetUpTable(160, 40, 80, 30 * 256, 30, mItemTable)
         ReDim Me.mIniBuffer(Me.mBufferSize - 1)
-        Me.mUpdownReadOnly = False
-        ReDim Me.mModeSetting(0, 0)
-        ReDim Me.mColMode(29)
-        Me.mModelFieldNo = -99
-        Me.mDefaultMode = 0
-        Me.mModeSetting(0, 0) = ""
-        Me.mGetData = False
-        SetCheckItems(mItemTable)
-        InitCheckItem()
-
     End Sub
 End Class

@@ -19,20 +19,7 @@ Public Class TstrUtilityData
     "61#int#8#2#2#2##4#0#60#0#0#OFF#OFF##Auto Power Off#オートパワーオフ#min#0"}
 
   Public Sub New()
-    Me.mTitleWidth = 160
-    Me.mUnitWidth = 40
-    Me.mItemWidth = 100
-    Me.mBufferSize = 16
-    ReDim Me.mBuffer(Me.mBufferSize - 1)
-    Me.mUpdownReadOnly = False
-    ReDim Me.mModeSetting(0, 0)
-    ReDim Me.mColMode(1)
-    Me.mModelFieldNo = -99
-    Me.mDefaultMode = 0
-    Me.mModeSetting(0, 0) = ""
-    Me.mGetData = False
-    SetCheckItems(mItemTable)
-    InitCheckItem()
+    SetUpTable(160, 40, 100, 16, 2, mItemTable)
   End Sub
 
   ReadOnly Property CheckItem() As TStructureBase.strctCheckItem()
