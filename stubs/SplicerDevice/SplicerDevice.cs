@@ -10,6 +10,7 @@ using System.Net;
 using System.Net.Sockets;
 using System.Text;
 using System.Threading;
+using wdapi_dotnet;
 
 public static class SplicerDevice
 {
@@ -62,13 +63,13 @@ public static class SplicerDevice
     {
         while (true)
         {
-            byte[] head = ReadExactly(stream, 10);
+            byte[] head = Wire.ReadExactly(stream, 10);
             byte op = head[0], pipe = head[1];
-            int length = (int)GetUInt(head, 2);
-            uint timeout = GetUInt(head, 6);
+            int length = (int)Wire.GetUInt(head, 2);
+            uint timeout = Wire.GetUInt(head, 6);
             if (op == 0)
             {
-                Write(ReadExactly(stream, length));
+                Write(Wire.ReadExactly(stream, length));
                 Reply(stream, Success, (uint)length, null);
             }
             else if (op == 1)
@@ -95,8 +96,8 @@ public static class SplicerDevice
     private static void Reply(NetworkStream stream, uint status, uint length, byte[] data)
     {
         byte[] head = new byte[8];
-        PutUInt(head, 0, status);
-        PutUInt(head, 4, length);
+        Wire.PutUInt(head, 0, status);
+        Wire.PutUInt(head, 4, length);
         stream.Write(head, 0, 8);
         if (data != null && data.Length > 0) stream.Write(data, 0, data.Length);
     }
@@ -251,31 +252,5 @@ public static class SplicerDevice
             }
         }
         return memory;
-    }
-
-    private static byte[] ReadExactly(Stream stream, int count)
-    {
-        byte[] data = new byte[count];
-        int done = 0;
-        while (done < count)
-        {
-            int n = stream.Read(data, done, count - done);
-            if (n <= 0) throw new IOException("closed");
-            done += n;
-        }
-        return data;
-    }
-
-    private static void PutUInt(byte[] b, int offset, uint value)
-    {
-        b[offset] = (byte)(value >> 24);
-        b[offset + 1] = (byte)(value >> 16);
-        b[offset + 2] = (byte)(value >> 8);
-        b[offset + 3] = (byte)value;
-    }
-
-    private static uint GetUInt(byte[] b, int offset)
-    {
-        return (uint)(b[offset] << 24 | b[offset + 1] << 16 | b[offset + 2] << 8 | b[offset + 3]);
     }
 }

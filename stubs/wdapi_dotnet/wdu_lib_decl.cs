@@ -227,8 +227,8 @@ namespace wdapi_dotnet
                     byte[] head = new byte[10];
                     head[0] = op;
                     head[1] = (byte)pipe;
-                    PutUInt(head, 2, length);
-                    PutUInt(head, 6, timeout);
+                    Wire.PutUInt(head, 2, length);
+                    Wire.PutUInt(head, 6, timeout);
                     device.Stream.Write(head, 0, head.Length);
                     if (op == 0 && size > 0)
                     {
@@ -237,12 +237,12 @@ namespace wdapi_dotnet
                         device.Stream.Write(data, 0, data.Length);
                     }
                     device.Client.ReceiveTimeout = (int)Math.Max(timeout, 1000) + 5000;
-                    byte[] reply = ReadExactly(device.Stream, 8);
-                    uint status = GetUInt(reply, 0);
-                    uint count = GetUInt(reply, 4);
+                    byte[] reply = Wire.ReadExactly(device.Stream, 8);
+                    uint status = Wire.GetUInt(reply, 0);
+                    uint count = Wire.GetUInt(reply, 4);
                     if (op == 1)
                     {
-                        byte[] data = ReadExactly(device.Stream, (int)count);
+                        byte[] data = Wire.ReadExactly(device.Stream, (int)count);
                         uint n = Math.Min(count, size);
                         if (n > 0) Marshal.Copy(data, 0, (IntPtr)buffer, (int)n);
                         transferred = n;
@@ -259,32 +259,6 @@ namespace wdapi_dotnet
                     return WD_OPERATION_FAILED;
                 }
             }
-        }
-
-        private static byte[] ReadExactly(Stream stream, int count)
-        {
-            byte[] data = new byte[count];
-            int done = 0;
-            while (done < count)
-            {
-                int n = stream.Read(data, done, count - done);
-                if (n <= 0) throw new IOException("device closed");
-                done += n;
-            }
-            return data;
-        }
-
-        private static void PutUInt(byte[] b, int offset, uint value)
-        {
-            b[offset] = (byte)(value >> 24);
-            b[offset + 1] = (byte)(value >> 16);
-            b[offset + 2] = (byte)(value >> 8);
-            b[offset + 3] = (byte)value;
-        }
-
-        private static uint GetUInt(byte[] b, int offset)
-        {
-            return (uint)(b[offset] << 24 | b[offset + 1] << 16 | b[offset + 2] << 8 | b[offset + 3]);
         }
     }
 }
