@@ -86,7 +86,7 @@ Partial Public Class TMainForm
 
         Me.Cursor = Cursors.WaitCursor
         strSheets = fgrMemory.LoadExcelSheetNames(OFD.FileName)
-        fgrMemory.Cols.Count = 3
+        fgrMemory.Cols.Count = 4
         Using grid As New C1FlexGrid
             Do While Array.IndexOf(strSheets, "Memory" & nPage.ToString) >= 0
                 grid.LoadExcel(OFD.FileName, "Memory" & nPage.ToString, FileFlags.IncludeFixedCells)

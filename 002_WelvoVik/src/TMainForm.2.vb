@@ -255,6 +255,7 @@ Partial Public Class TMainForm
         Me.tabError.Size = New System.Drawing.Size(1002, 609)
         Me.tabError.TabIndex = 0
         Me.tabError.TabStop = False
+        Me.tabError.Visible = False
         '
         'tbpError1
         '

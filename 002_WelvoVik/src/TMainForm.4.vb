@@ -386,6 +386,32 @@ Partial Public Class TMainForm
         End If
 
     End Sub
+
+    '------------------------------------------------------------
+    '   設定グリッドの編集中イベント処理
+    '
+    '    機能　      : 編集中の文字を項目の規則で検査し、誤りのセルに印を付ける
+    '------------------------------------------------------------
+    Private Sub fgrConfig_ChangeEdit(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrSpliceMode.ChangeEdit, fgrUtility.ChangeEdit, fgrHeaterMode.ChangeEdit
+        Dim tmpfgr As C1.Win.C1FlexGrid.C1FlexGrid = CType(sender, C1FlexGrid)
+        ConfigTable(tmpfgr).ItemCheck(tmpfgr, tmpfgr.Editor.Text, tmpfgr.Row, tmpfgr.Col)
+    End Sub
+
+    '------------------------------------------------------------
+    '   設定グリッドの編集中キー入力イベント処理
+    '
+    '    機能　      : 数値の項目には数字と"-"だけを通す
+    '------------------------------------------------------------
+    Private Sub fgrConfig_KeyPressEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fgrSpliceMode.KeyPressEdit, fgrUtility.KeyPressEdit, fgrHeaterMode.KeyPressEdit
+        e.Handled = ConfigTable(CType(sender, C1FlexGrid)).KeyPressCheck(e.Row, e.Col, e)
+    End Sub
+
+    ''' <summary>The item table that a settings grid shows.</summary>
+    Private Function ConfigTable(ByVal pGrid As C1FlexGrid) As TStructureBase
+        If pGrid Is fgrSpliceMode Then Return mMSS
+        If pGrid Is fgrUtility Then Return mMSU
+        Return mMSH
+    End Function
     '------------------------------------------------------------
     '   エラー情報保存イベント処理（0～7）
     '

@@ -153,7 +153,7 @@ Partial Public Class TMainForm
         If MsgBox(strMsg, MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
 
         Me.Cursor = Cursors.WaitCursor
-        lblStatus.Text = mMSG.Message(80)
+        lblStatus.Text = mMSG.Message(40)
         If UpgradeFirmware(lblStatus, prgUpgBar, strModel, strVersion, mLanguage) <> 0 Then
             Me.Cursor = Cursors.Default
             lblErrorMSG.Text = lblStatus.Text

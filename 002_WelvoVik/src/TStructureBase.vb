@@ -371,7 +371,7 @@ Public Class TStructureBase
                                     pStructGrid(grdRow, 0) = " "
                                     ' Rows without a type show a placeholder number, and
                                     ' "*SplicerModel*" is replaced by the name for mSplicerModel.
-                                    If mcCheckItem(cnt1).Value(colcnt) = "*SplicerModel*" Then
+                                    If mcCheckItem(cnt1).Value(colcnt) = "*SplicerModel*" Or Array.IndexOf(mSplicerName, mcCheckItem(cnt1).Value(colcnt)) >= 0 Then
                                         mcCheckItem(cnt1).Value(colcnt) = mSplicerName(mSplicerModel)
                                     End If
                                 Else
@@ -1306,6 +1306,8 @@ moji_err:
     Public Sub ClearValue()
         Dim cnt1 As Integer, cnt2 As Integer
         For cnt1 = 0 To UBound(mcCheckItem)
+            ' Rows without a type hold no data: the model row keeps its name.
+            If mcCheckItem(cnt1).Type = "" Then Continue For
             For cnt2 = 0 To UBound(mcCheckItem(cnt1).Value)
                 mcCheckItem(cnt1).Value(cnt2) = ""
             Next

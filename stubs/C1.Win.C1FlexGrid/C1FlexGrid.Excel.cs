@@ -59,9 +59,10 @@ namespace C1.Win.C1FlexGrid
                 IRow row = sheet.CreateRow(r - rowOffset);
                 for (int c = colOffset; c < ColCount; c++)
                 {
+                    // An empty cell is written blank, so the sheet keeps the grid's size.
                     object value = cells[r, c];
-                    if (value == null) continue;
                     ICell cell = row.CreateCell(c - colOffset);
+                    if (value == null) continue;
                     if (value is string) cell.SetCellValue((string)value);
                     else if (value is bool) cell.SetCellValue((bool)value);
                     else if (value is IConvertible && !(value is DateTime) && !(value is char)) cell.SetCellValue(Convert.ToDouble(value));

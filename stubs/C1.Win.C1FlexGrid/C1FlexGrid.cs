@@ -60,6 +60,10 @@ namespace C1.Win.C1FlexGrid
 
         public event RowColEventHandler AfterEdit;
         public event RowColEventHandler LeaveEdit;
+        /// <summary>Raised when the editor's text changes; Row, Col and Editor give the cell and its text.</summary>
+        public event EventHandler ChangeEdit;
+        /// <summary>Raised for each key pressed in the editor; Handled refuses the key.</summary>
+        public event KeyPressEditEventHandler KeyPressEdit;
         public event GetErrorInfoEventHandler GetCellErrorInfo;
 
         internal int RowCount { get { return cells.GetLength(0); } }
@@ -421,6 +425,8 @@ namespace C1.Win.C1FlexGrid
             editor.Enabled = true;
             editor.KeyDown += EditorKeyDown;
             editor.Leave += EditorLeave;
+            editor.TextChanged += EditorTextChanged;
+            editor.KeyPress += EditorKeyPress;
             Controls.Add(editor);
             editor.BringToFront();
             editor.Focus();
@@ -437,6 +443,31 @@ namespace C1.Win.C1FlexGrid
             FinishEditing(true);
         }
 
+        /// <summary>After ChangeEdit, a cell in error keeps its mark beside the editor, and the editor shows the error text.</summary>
+        private void EditorTextChanged(object sender, EventArgs e)
+        {
+            if (ChangeEdit != null) ChangeEdit(this, e);
+            string text = "";
+            if (ShowErrors && GetCellErrorInfo != null)
+            {
+                GetErrorInfoEventArgs args = new GetErrorInfoEventArgs(editRow, editCol);
+                GetCellErrorInfo(this, args);
+                text = args.ErrorText ?? "";
+            }
+            Control editor = (Control)sender;
+            editor.Width = CellBounds(editRow, editCol).Width - (text == "" ? 0 : 8);
+            errorTip.SetToolTip(editor, text);
+            Invalidate();
+        }
+
+        private void EditorKeyPress(object sender, KeyPressEventArgs e)
+        {
+            if (KeyPressEdit == null) return;
+            KeyPressEditEventArgs args = new KeyPressEditEventArgs(editRow, editCol, e.KeyChar);
+            KeyPressEdit(this, args);
+            e.Handled = args.Handled;
+        }
+
         /// <summary>Closes the editor; with commit the typed text, in the style's DataType and Format, becomes the cell value.</summary>
         public void FinishEditing(bool commit)
         {
@@ -446,6 +477,9 @@ namespace C1.Win.C1FlexGrid
             Editor = null;
             editor.KeyDown -= EditorKeyDown;
             editor.Leave -= EditorLeave;
+            editor.TextChanged -= EditorTextChanged;
+            editor.KeyPress -= EditorKeyPress;
+            errorTip.SetToolTip(editor, "");
             if (commit)
             {
                 CellStyle style = cellStyles[r, c];

@@ -62,6 +62,14 @@ namespace C1.Win.C1FlexGrid
     }
     public delegate void RowColEventHandler(object sender, RowColEventArgs e);
 
+    public class KeyPressEditEventArgs : KeyPressEventArgs
+    {
+        public KeyPressEditEventArgs(int row, int col, char keyChar) : base(keyChar) { Row = row; Col = col; }
+        public int Row { get; private set; }
+        public int Col { get; private set; }
+    }
+    public delegate void KeyPressEditEventHandler(object sender, KeyPressEditEventArgs e);
+
     public class RangeEventArgs : EventArgs
     {
         public CellRange OldRange { get; set; }

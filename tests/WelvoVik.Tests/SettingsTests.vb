@@ -97,6 +97,15 @@ Public Class SettingsTests
                 mForm.btnReadExcelSetting.PerformClick()
             End Using
             Assert.Equal(Expected, Values())
+            Using New Dialogs("again.xls", "OK")
+                mForm.btnSaveExcelSetting.PerformClick()
+            End Using
+            Using grid As New C1FlexGrid
+                For Each sheet In {"SpliceMode", "Utility", "HeaterMode"}
+                    grid.LoadExcel(Path.Combine(mSplicer.Folder, "again.xls"), sheet, FileFlags.IncludeFixedCells)
+                    Assert.Equal("VALBEVIK18S", grid(0, 3))
+                Next
+            End Using
 
             Using grid As New C1FlexGrid
                 grid.LoadExcel(book, "Utility", FileFlags.IncludeFixedCells)
@@ -111,13 +120,24 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub EditingShowsNamesAndOffAndAClickBringsTheDateBack()
+    Public Sub EditingMarksBadValuesShowsNamesAndOffAndAClickBringsTheDateBack()
         Ui.Run(Sub()
             Dim grid As C1FlexGrid = mForm.fgrUtility
             mForm.tabSetting.SelectedTab = mForm.tpgOthers
+            Dim mark As New GetErrorInfoEventArgs(4, 3)
             grid.Select(4, 3)
             grid.StartEditing()
+            Dim key As New KeyPressEventArgs("a"c)
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid.Editor, {key})
+            Assert.True(key.Handled)
+            grid.Editor.Text = "75"
+            mForm.mMSU.SetCellErrorInfo(grid, grid, mark)
+            Assert.Equal("Error", mark.ErrorText)
+            Assert.Equal(Color.LightPink, grid.Editor.BackColor)
+            mark.ErrorText = ""
             grid.Editor.Text = "0"
+            mForm.mMSU.SetCellErrorInfo(grid, grid, mark)
+            Assert.Equal("", mark.ErrorText)
             grid.FinishEditing(True)
             Assert.Equal("OFF", grid(4, 3))
 

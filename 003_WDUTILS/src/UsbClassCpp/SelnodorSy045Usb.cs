@@ -7,7 +7,7 @@ using UsbStreaming;
 
 namespace UsbClassCpp
 {
-    [Guid("91CB70D6-446A-4b8c-9C3D-26EFCA726469")]
+    [Guid("91CB70D6-446A-4b8c-9C3D-26EFCA726469"), ComSourceInterfaces(typeof(IUsbEvent))]
     public partial class SelnodorSy045Usb : IUsbService, IDisposable
     {
         private static int WIDTH_PIXELS = 320;
