@@ -15,7 +15,7 @@ namespace C1.Win.C1FlexGrid
         private CellStyle[,] cellStyles = new CellStyle[0, 0];
         private readonly VScrollBar vScroll = new VScrollBar();
         private readonly HScrollBar hScroll = new HScrollBar();
-        private readonly ToolTip errorTip = new ToolTip();
+        private readonly ToolTip errorTip = new ToolTip { ShowAlways = true };
         private int editRow = -1, editCol = -1;
         private bool ownEditor;
         private string tipText = "";
