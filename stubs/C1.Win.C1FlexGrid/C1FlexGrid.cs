@@ -284,15 +284,17 @@ namespace C1.Win.C1FlexGrid
             TextFormatFlags flags = TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis |
                 (align == TextAlignEnum.RightCenter ? TextFormatFlags.Right : align == TextAlignEnum.CenterCenter ? TextFormatFlags.HorizontalCenter : TextFormatFlags.Left);
             TextRenderer.DrawText(g, GetDisplayText(r, c), Font, rect, selected ? SystemColors.HighlightText : ForeColor, flags);
-            if (ShowErrors && !isFixed && GetCellErrorInfo != null)
-            {
-                GetErrorInfoEventArgs args = new GetErrorInfoEventArgs(r, c);
-                GetCellErrorInfo(this, args);
-                if (!string.IsNullOrEmpty(args.ErrorText))
-                {
-                    g.FillPolygon(Brushes.Red, new[] { new Point(rect.Right - 8, rect.Y), new Point(rect.Right, rect.Y), new Point(rect.Right, rect.Y + 8) });
-                }
-            }
+            if (ErrorText(r, c) != "")
+                g.FillPolygon(Brushes.Red, new[] { new Point(rect.Right - 8, rect.Y), new Point(rect.Right, rect.Y), new Point(rect.Right, rect.Y + 8) });
+        }
+
+        /// <summary>The text GetCellErrorInfo gives cell (r, c); "" without ShowErrors or a handler, and for a fixed cell.</summary>
+        private string ErrorText(int r, int c)
+        {
+            if (!ShowErrors || r < Rows.Fixed || c < Cols.Fixed || GetCellErrorInfo == null) return "";
+            GetErrorInfoEventArgs args = new GetErrorInfoEventArgs(r, c);
+            GetCellErrorInfo(this, args);
+            return args.ErrorText ?? "";
         }
 
         protected override void OnResize(EventArgs e)
@@ -316,13 +318,7 @@ namespace C1.Win.C1FlexGrid
             HitTest(e.Location, out r, out c);
             MouseRow = r;
             MouseCol = c;
-            string text = "";
-            if (ShowErrors && r >= Rows.Fixed && c >= Cols.Fixed && GetCellErrorInfo != null)
-            {
-                GetErrorInfoEventArgs args = new GetErrorInfoEventArgs(r, c);
-                GetCellErrorInfo(this, args);
-                text = args.ErrorText ?? "";
-            }
+            string text = ErrorText(r, c);
             if (text != tipText)
             {
                 tipText = text;
@@ -447,13 +443,7 @@ namespace C1.Win.C1FlexGrid
         private void EditorTextChanged(object sender, EventArgs e)
         {
             if (ChangeEdit != null) ChangeEdit(this, e);
-            string text = "";
-            if (ShowErrors && GetCellErrorInfo != null)
-            {
-                GetErrorInfoEventArgs args = new GetErrorInfoEventArgs(editRow, editCol);
-                GetCellErrorInfo(this, args);
-                text = args.ErrorText ?? "";
-            }
+            string text = ErrorText(editRow, editCol);
             Control editor = (Control)sender;
             editor.Width = CellBounds(editRow, editCol).Width - (text == "" ? 0 : 8);
             errorTip.SetToolTip(editor, text);
