@@ -41,6 +41,12 @@ Public Class TAutoUpdateForm
             End If
 
             strDLLoadPath = strArgs(1)
+            ' The download is run, so it comes only over HTTPS, whose certificate proves the server.
+            If Not strDLLoadPath.StartsWith("https://", StringComparison.OrdinalIgnoreCase) Then
+                MsgBox("Update is Error" & vbCrLf & vbCrLf & strDLLoadPath)
+                Me.Close()
+                Exit Sub
+            End If
 
             strPname = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
 
@@ -126,6 +132,8 @@ Public Class TAutoUpdateForm
             MsgBox("AutoUpdate is Error")
             Me.Close()
             Exit Sub
+        Finally
+            wc.Dispose()
         End Try
 
     End Sub

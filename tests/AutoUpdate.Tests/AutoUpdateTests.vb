@@ -1,9 +1,11 @@
 Imports System.IO
 Imports System.Net
+Imports System.Net.Security
+Imports System.Security.Cryptography.X509Certificates
 
 ''' <summary>
 ''' TCompress as the two programs call it, and an update run of AutoUpdate in a folder of its own
-''' against an HTTP server on this machine.
+''' against an HTTPS server on this machine.
 ''' </summary>
 Public Class AutoUpdateTests
 
@@ -43,8 +45,59 @@ Public Class AutoUpdateTests
         Return data
     End Function
 
+    ''' <summary>Runs openssl in the folder; the files it makes stay there.</summary>
+    Private Shared Function OpenSsl(ByVal folder As String, ByVal arguments As String) As String
+        Dim start As New ProcessStartInfo("openssl", arguments) With {.UseShellExecute = False, .WorkingDirectory = folder, .RedirectStandardOutput = True}
+        Using run As Process = Process.Start(start)
+            Dim output As String = run.StandardOutput.ReadToEnd()
+            run.WaitForExit()
+            Assert.Equal(0, run.ExitCode)
+            Return output.Trim()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A certificate for 127.0.0.1, trusted by a Mono program whose configuration folder is
+    ''' trustFolder (Mono reads trusted roots from .mono/new-certs/Trust there).
+    ''' </summary>
+    Private Shared Function Certificate(ByVal folder As String, ByVal trustFolder As String) As X509Certificate2
+        OpenSsl(folder, "req -x509 -newkey rsa:2048 -nodes -keyout key.pem -out cert.pem -days 1 -subj /CN=127.0.0.1 -addext subjectAltName=IP:127.0.0.1")
+        OpenSsl(folder, "pkcs12 -export -in cert.pem -inkey key.pem -out cert.pfx -passout pass:x -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1")
+        Dim trust As String = Path.Combine(trustFolder, ".mono", "new-certs", "Trust")
+        Directory.CreateDirectory(trust)
+        IO.File.Copy(Path.Combine(folder, "cert.pem"), Path.Combine(trust, OpenSsl(folder, "x509 -subject_hash -noout -in cert.pem") & ".0"))
+        Return New X509Certificate2(Path.Combine(folder, "cert.pfx"), "x")
+    End Function
+
+    ''' <summary>Answers one HTTPS request on the listener with the data.</summary>
+    Private Shared Function ServeOnce(ByVal listener As Sockets.TcpListener, ByVal certificate As X509Certificate2, ByVal data() As Byte) As Threading.Tasks.Task
+        Return Threading.Tasks.Task.Run(Sub()
+                                            Using client As Sockets.TcpClient = listener.AcceptTcpClient(), ssl As New SslStream(client.GetStream())
+                                                ssl.AuthenticateAsServer(certificate)
+                                                Dim reader As New StreamReader(ssl)
+                                                Do Until reader.ReadLine() = ""
+                                                Loop
+                                                Dim head() As Byte = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & data.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                                                ssl.Write(head, 0, head.Length)
+                                                ssl.Write(data, 0, data.Length)
+                                            End Using
+                                        End Sub)
+    End Function
+
+    ''' <summary>Runs AutoUpdate in the folder; False when it has not ended after the wait, and it is then stopped.</summary>
+    Private Shared Function RunAutoUpdate(ByVal folder As String, ByVal address As String, ByVal milliseconds As Integer) As Boolean
+        Dim start As New ProcessStartInfo("mono", """" & Path.Combine(folder, "AutoUpdate.exe") & """ " & address) With {.UseShellExecute = False, .WorkingDirectory = folder}
+        start.EnvironmentVariables("MONO_IOMAP") = "all"
+        start.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(folder, "config")
+        Using run As Process = Process.Start(start)
+            If run.WaitForExit(milliseconds) Then Return True
+            run.Kill()
+            Return False
+        End Using
+    End Function
+
     <Fact>
-    Public Sub UpdateInstallsTheDownloaderRenamesTheProgramAndStartsIt()
+    Public Sub UpdateComesOnlyOverHttpsThenInstallsTheDownloaderRenamesTheProgramAndStartsIt()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "autoupdate-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         For Each file As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
@@ -54,25 +107,30 @@ Public Class AutoUpdateTests
         IO.File.WriteAllBytes(Path.Combine(folder, "WelvoVik.exe"), oldProgram)
         Dim downloader() As Byte = SmallProgram(Path.Combine(folder, "started.txt"))
 
+        Dim listener As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
         Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
         probe.Start()
-        Dim address As String = "http://127.0.0.1:" & CType(probe.LocalEndpoint, IPEndPoint).Port & "/"
+        Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
         probe.Stop()
-        Using listener As New HttpListener
-            listener.Prefixes.Add(address)
-            listener.Start()
-            Dim served = Threading.Tasks.Task.Run(Sub()
-                                                       Dim ctx As HttpListenerContext = listener.GetContext()
-                                                       Dim data() As Byte = Pack(downloader)
-                                                       ctx.Response.OutputStream.Write(data, 0, data.Length)
-                                                       ctx.Response.Close()
-                                                   End Sub)
-            Dim start As New ProcessStartInfo("mono", """" & Path.Combine(folder, "AutoUpdate.exe") & """ " & address & "ValbevikDownloader.gz") With {.UseShellExecute = False, .WorkingDirectory = folder}
-            start.EnvironmentVariables("MONO_IOMAP") = "all"
-            Using run As Process = Process.Start(start)
-                Assert.True(run.WaitForExit(60000))
-            End Using
+        ' Over plain HTTP the download is refused: the message stays up and nothing is installed.
+        Using plain As New HttpListener
+            plain.Prefixes.Add("http://127.0.0.1:" & port & "/")
+            plain.Start()
+            Threading.Tasks.Task.Run(Sub()
+                                         Dim ctx As HttpListenerContext = plain.GetContext()
+                                         Dim data() As Byte = Pack(downloader)
+                                         ctx.Response.OutputStream.Write(data, 0, data.Length)
+                                         ctx.Response.Close()
+                                     End Sub)
+            Assert.False(RunAutoUpdate(folder, "http://127.0.0.1:" & port & "/ValbevikDownloader.gz", 10000))
         End Using
+        Assert.True(IO.File.Exists(Path.Combine(folder, "WelvoVik.exe")))
+        Assert.False(IO.File.Exists(Path.Combine(folder, "ValbevikDownloader.exe")))
+
+        ServeOnce(listener, Certificate(folder, Path.Combine(folder, "config")), Pack(downloader))
+        Assert.True(RunAutoUpdate(folder, "https://127.0.0.1:" & CType(listener.LocalEndpoint, IPEndPoint).Port & "/ValbevikDownloader.gz", 60000))
+        listener.Stop()
 
         Assert.Equal(downloader, IO.File.ReadAllBytes(Path.Combine(folder, "ValbevikDownloader.exe")))
         Assert.False(IO.File.Exists(Path.Combine(folder, "WelvoVik.exe")))
