@@ -69,9 +69,9 @@ Module MFunction
     ''' </summary>
     ''' <param name="buf">バイト配列</param>
     ''' <param name="pos">位置</param>
-    ''' <returns>浮動小数点single型</returns>
+    ''' <returns>整数Integer型</returns>
     ''' <remarks></remarks>
-    Public Function ReverseToInt32(ByRef buf() As Byte, ByVal pos As Integer) As Single
+    Public Function ReverseToInt32(ByRef buf() As Byte, ByVal pos As Integer) As Integer
         Dim myFld As Int32Field
         Dim size As Integer
         Dim ptr As IntPtr
@@ -487,6 +487,11 @@ Module MFunction
         SW.Close()
         Return (True)
 L0:
+        ' The writer is closed on an error too, so the file is not left open.
+        Resume L1
+L1:
+        On Error Resume Next
+        SW.Close()
         Return (False)
 
     End Function
@@ -502,10 +507,9 @@ L0:
 
         '   Character "NULL"を削除する
         mRtnString = Trim(pText)
-        ' Spaces are trimmed before the cut, so "AB  " followed by nulls becomes "AB  " and keeps
-        ' its inner spaces.
+        ' Spaces are trimmed again after the cut, so "AB  " followed by nulls becomes "AB".
         I = InStr(mRtnString, vbNullChar)
         If I > 0 Then mRtnString = Mid(mRtnString, 1, I - 1)
-        Return mRtnString
+        Return Trim(mRtnString)
     End Function
 End Module

@@ -261,8 +261,7 @@ Module MUpgradeSplicer
         If Ret Then : Return 1 : End If '戻り値=エラー
         '書込データ生成　0～SectorSize-1
         For i = 0 To SectorSize - 1
-            ' For 8 KiB sectors (63-70) only the first 8192 bytes of ByData are filled. The rest
-            ' stay 0.
+            ' For 8 KiB sectors (63-70) only the first 8192 bytes of ByData are filled and sent.
             ByData(i) = UpgWrtData(SectorStartAddr + i)
         Next
 
@@ -301,7 +300,7 @@ Module MUpgradeSplicer
 
         'データ送信(セクタ0～17byte)
         'データ受信(無し)
-        dwError = UsbSrvSend(ByData, UBound(ByData) + 1, TRANSFER_TIMEOUT)
+        dwError = UsbSrvSend(ByData, SectorSize, TRANSFER_TIMEOUT)
         If dwError <> 0 Then
             Txstr = Stat2Str(dwError)
             MsgBox(WelvoVik.TMainForm.mMSG.Message(43) & vbCrLf & vbCrLf & WelvoVik.TMainForm.mMSG.Message(44) & vbCrLf & vbCrLf & Txstr)

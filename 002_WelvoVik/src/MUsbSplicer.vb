@@ -42,7 +42,7 @@ Module MUsbSplicer
     Public strTimeLog As String
 
     Public ErrInfo As String
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Private Declare Function timeGetTime Lib "winmm.dll" () As Integer
     Public TimeStart As Long
     Public TimeEnd As Long
     Public Buffer(BUF_MAX - 1) As Byte
@@ -401,8 +401,7 @@ Module MUsbSplicer
             'If OK, Other information read
             'If NG then return false
             nl = doc.SelectNodes("UpdateInformation/Update", nsmgr)
-            ' If no entry matches pModel, the arrays keep the previous call's contents. If
-            ' mFarmVirsion was never filled, UBound throws and the function returns False.
+            ' If no entry matches pModel, the function returns False and the arrays are not used.
             If nl.Count > 0 Then
                 For i = 0 To nl.Count - 1
                     ' Any Update element without a model attribute makes the whole call return
@@ -513,7 +512,7 @@ Module MUsbSplicer
                     End If
                 Next
             End If
-            ' Set before the UBound step, but the Catch still returns False if that step throws.
+            If n = 0 Then Return False
             GetUpdateInformation = True
 
             'Current version No
@@ -526,7 +525,7 @@ Module MUsbSplicer
     Public Function ACK_NCK_MessageCheck() As Boolean
         ' True only when ErrInfo starts with one of these texts, meaning the failure happened at
         ' the acknowledgement stage or in its result.
-        If Mid(ErrInfo, 1, 21) = "ACK/NCK Receive Error" Or Mid(ErrInfo, 1, 12) = "Receive(NCK)" Or _
+        If Mid(ErrInfo, 1, 21) = "ACK/NCK Receive Error" Or Mid(ErrInfo, 1, 11) = "Receive NCK" Or _
             Mid(ErrInfo, 1, 20) = "Receive Unknown Data" Then
             ACK_NCK_MessageCheck = True
         Else

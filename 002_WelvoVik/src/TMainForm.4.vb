@@ -581,6 +581,7 @@ Partial Public Class TMainForm
             Else
                 tmrUpdateCheck.Enabled = True
                 mNetworkWaitCount -= 1
+                Exit Sub
             End If
         End If
 

@@ -20,6 +20,7 @@ Partial Public Class TMainForm
         Dim strNewest As String
 
         If Not GetUpdateInformation(CStr(pModel), pUpdateInformation, pCheck, mLanguage) Then
+            mGetUpdateInformation = False
             If pShow Then MsgBox(mMSG.Message(78) & vbCrLf & vbCrLf & mMSG.Message(79), MsgBoxStyle.Exclamation)
             Return False
         End If

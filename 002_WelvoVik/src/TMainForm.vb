@@ -253,6 +253,6 @@ Partial Public Class TMainForm
     ''' that is not the elapsed time. The call takes no arguments, so no string marshalling or
     ''' character set applies.
     ''' </summary>
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Private Declare Function timeGetTime Lib "winmm.dll" () As Integer
 
 End Class

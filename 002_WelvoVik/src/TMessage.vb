@@ -325,7 +325,7 @@ Public Class TMessage
                     "Cannot connect to the Internet site.", _
                     "Please check the internet connection.", _
                     "Installing the new firmware...", _
-                    "MSG0820", _
+                    "You can continue to install the firmware.", _
                     "The version of the present firmware", _
                     "The version of the new firmware", _
                     "The firmware has already been updated with the latest version.", _

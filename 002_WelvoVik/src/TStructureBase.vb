@@ -988,7 +988,7 @@ Public Class TStructureBase
                                     End If
                                 Next
                                 If wShort < 0 Then
-                                    wShort = CInt(pField)
+                                    wShort = CInt(CDbl(pField) * 10 ^ pSyosu)
                                 End If
                                 ' This is the inverse of the enum shift in ReverseField. With Min
                                 ' -3, name 0 writes -3.
@@ -998,8 +998,8 @@ Public Class TStructureBase
                             End If
                         End If
                     Else
-
-                        wShort = CInt(pField)
+                        ' Scaled as ReverseField shows it: 1.25 with Syosu 2 writes 125.
+                        wShort = CInt(CDbl(pField) * 10 ^ pSyosu)
                     End If
 
                 End If
@@ -1347,6 +1347,9 @@ moji_err:
         Dim colMode As Integer
         Dim structIdx, iKey As Integer
         Dim aryIdx As Integer
+        If pCol < 3 Then
+            Return True
+        End If
         colMode = mColMode(pCol - 3)
 
         structIdx = mStructIndex(
@@ -1862,8 +1865,9 @@ moji_err:
                 mTypeNameDC(aryCnt) = wDCname
             End If
         Next
-        ' Sorting happens after the pairing, so only Min and Max come from the sorted list.
-        System.Array.Sort(codeR)
+        ' Sorting happens after the pairing, so only Min and Max come from the sorted list. The
+        ' codes sort as numbers, so 12 comes after 5.
+        System.Array.Sort(codeR, Function(a, b) CInt(a).CompareTo(CInt(b)))
         wCnt = UBound(mcCheckItem(pCodeIndex).Model)
         For aryCnt = 0 To wCnt
             mcCheckItem(pCodeIndex).Model(aryCnt).Min = CInt(codeR(0))

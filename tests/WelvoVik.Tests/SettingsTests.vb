@@ -130,6 +130,8 @@ Public Class SettingsTests
             Dim key As New KeyPressEventArgs("a"c)
             GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid.Editor, {key})
             Assert.True(key.Handled)
+            ' A key in a title column, where the grid stands after display, is refused too.
+            Assert.True(mForm.mMSU.KeyPressCheck(4, 1, New KeyPressEventArgs("1"c)))
             grid.Editor.Text = "75"
             mForm.mMSU.SetCellErrorInfo(grid, grid, mark)
             Assert.Equal("Error", mark.ErrorText)

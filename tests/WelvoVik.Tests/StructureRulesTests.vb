@@ -8,15 +8,15 @@ Public Class StructureRulesTests
     Private ReadOnly mBase As New TStructureBase
     Private ReadOnly mBuf(15) As Byte
 
-    Private Function Read(ByVal type As String, ByVal names As String, Optional ByVal min As Integer = 0, Optional ByVal title As String = "", Optional ByVal length As Integer = 2) As String
+    Private Function Read(ByVal type As String, ByVal names As String, Optional ByVal min As Integer = 0, Optional ByVal title As String = "", Optional ByVal length As Integer = 2, Optional ByVal syosu As Integer = 0) As String
         Dim field As String = ""
-        Assert.False(mBase.ReverseField(type, mBuf, 0, "0", length, field, names, min, 0, title))
+        Assert.False(mBase.ReverseField(type, mBuf, 0, "", length, field, names, min, syosu, title))
         Return field
     End Function
 
-    Private Sub Write(ByVal type As String, ByVal text As String, ByVal names As String, Optional ByVal min As Integer = 0, Optional ByVal max As Integer = 0, Optional ByVal length As Integer = 2)
+    Private Sub Write(ByVal type As String, ByVal text As String, ByVal names As String, Optional ByVal min As Integer = 0, Optional ByVal max As Integer = 0, Optional ByVal length As Integer = 2, Optional ByVal syosu As Integer = 0)
         Array.Clear(mBuf, 0, mBuf.Length)
-        Assert.False(mBase.ConvertField(type, mBuf, 0, length, text, min, max, 0, names, ""))
+        Assert.False(mBase.ConvertField(type, mBuf, 0, length, text, min, max, syosu, names, ""))
     End Sub
 
     <Fact>
@@ -68,6 +68,31 @@ Public Class StructureRulesTests
         Assert.False(st.ByteToStructTable())
         Assert.Equal({"OFF", "60"}, st.mcCheckItem(61).Value)
         Assert.Equal({"AC", "Battery"}, st.mcCheckItem(60).Value)
+    End Sub
+
+    <Fact>
+    Public Sub NumbersKeepEveryDigitAndTheirScale()
+        Write("long", "16777217", "", length:=4)
+        Assert.Equal({1, 0, 0, 1}, mBuf.Take(4).ToArray())
+        Assert.Equal("16777217", Read("long", "", length:=4))
+        Write("int", "1.25", "", syosu:=2)
+        Assert.Equal({0, 125}, {mBuf(0), mBuf(1)})
+        Assert.Equal("1.25", Read("int", "", syosu:=2))
+        Write("int", "LOW", "OFF,LOW,HIGH", min:=5, max:=60, syosu:=1)
+        Assert.Equal(5, mBuf(1))
+    End Sub
+
+    <Fact>
+    Public Sub CodeTableFileGivesNumericMinimumAndMaximum()
+        Dim ini As String = IO.Path.GetTempFileName()
+        MFunction.PutIniFile("FiberType", "Type2R", "5,12,1", ini)
+        MFunction.PutIniFile("FiberType", "Type2NE", "SM,NZ,AUTO", ini)
+        MFunction.PutIniFile("FiberType", "Type2NJ", "SM,NZ,AUTO", ini)
+        Dim st As New TstrSplicerMode
+        st.SaveCheckItem(1)
+        st.GetCodeTableFile(2, 1, 1, ini)
+        IO.File.Delete(ini)
+        Assert.Equal({1, 12}, {st.mcCheckItem(1).Model(0).Min, st.mcCheckItem(1).Model(0).Max})
     End Sub
 
 End Class

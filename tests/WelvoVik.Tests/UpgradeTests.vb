@@ -113,6 +113,7 @@ Public Class UpgradeTests
             Assert.True(MUsbSplicer.GetUpdateInformation("VALBEVIK18S", file, True, "ENG"))
             Assert.Equal({"02.00"}, MUsbSplicer.mFarmVirsion)
             Assert.Equal("fw.mot", MUsbSplicer.mFarmFileName(MUsbSplicer.mCurrentIdx))
+            Assert.False(MUsbSplicer.GetUpdateInformation("VALBEVIK18R", file, True, "ENG"))
             IO.File.WriteAllText(file, UpdateXml.Replace("model=""VALBEVIK60S""", ""))
             Assert.False(MUsbSplicer.GetUpdateInformation("VALBEVIK18S", file, True, "ENG"))
             IO.File.Delete(file)

@@ -23,6 +23,7 @@ Public Class UsbSplicerTests
         Use(New ScriptedUsb(ScriptedUsb.Nack))
         Assert.True(MUsbSplicer.UsbSrvSendCommand("K30"))
         Assert.Equal("Receive NCK", MUsbSplicer.ErrInfo)
+        Assert.True(MUsbSplicer.ACK_NCK_MessageCheck())
 
         Use(New ScriptedUsb(New Byte() {AscW("X"), AscW("Y"), 0, 1, 0, 0, 0, 0}))
         Assert.True(MUsbSplicer.UsbSrvSendCommand("K30"))
@@ -57,6 +58,16 @@ Public Class UsbSplicerTests
         Use(New ScriptedUsb(ScriptedUsb.Ack, ScriptedUsb.Nack))
         Assert.True(MUsbSplicer.UsbSrvSendData("K03", New Byte() {9, 8, 7, 6}, 3))
         Assert.Equal("Receive NCK", MUsbSplicer.ErrInfo)
+    End Sub
+
+    <Fact>
+    Public Sub FlashWriteSendsOneSectorOfItsOwnSize()
+        Dim usb = Use(New ScriptedUsb(New Byte(7) {}, New Byte(7) {}))
+        MUpgradeSplicer.UpgWrtData(4128768) = &H5A
+        Assert.Equal(0, MUpgradeSplicer.Func_Req_FlashWrite(63))
+        Assert.Equal("00-20-00-3F-00-00-00-00", ScriptedUsb.Text(usb.Written(0)))
+        Assert.Equal(8192, usb.Written(1).Length)
+        Assert.Equal(&H5A, usb.Written(1)(0))
     End Sub
 
     <Fact>
