@@ -84,6 +84,22 @@ public class UsbTests : IDisposable
     }
 
     [Fact]
+    public void DisposingAnEarlierInstanceOrTwiceLeavesTheSharedBlocksAlone()
+    {
+        splicer.PlugIn();
+        SelnodorSy045Usb earlier = new SelnodorSy045Usb();
+        Open();
+        Assert.True(Splicer.WaitFor(() => attached == 1));
+        earlier.Dispose();
+        Assert.Equal(0, Transfer(Frame(1, "K30"), true));
+
+        usb.UninitDriver();
+        usb.Dispose();
+        usb.Dispose();
+        usb = null;
+    }
+
+    [Fact]
     public void PluggingAndUnpluggingRaiseTheEvents()
     {
         Open();

@@ -28,7 +28,7 @@ namespace UsbClassCpp
         private unsafe static StreamingDecoder* Strm;
         /// <summary>
         /// All state is static and shared by every instance. Init points Instance at the latest
-        /// constructed object, so only that object raises events.
+        /// constructed object, so only that object raises events and frees the shared blocks.
         /// </summary>
         private static SelnodorSy045Usb Instance;
         private unsafe static WdUtil* Ut;
@@ -141,15 +141,16 @@ namespace UsbClassCpp
             {
                 // FromHandle returns null when g_hWnd is not a control in this process, and the
                 // event is then raised on the calling thread. Invoke blocks until the UI thread
-                // has run the handlers. An exception from Invoke, including one thrown by a
-                // handler, makes the catch raise the handlers again on the calling thread.
+                // has run the handlers. Only when the window is gone before Invoke could run them
+                // does the catch raise the handlers on the calling thread; a handler's own
+                // exception goes to the caller.
                 ctl = System.Windows.Forms.Control.FromHandle(g_hWnd);
                 if (ctl != null)
                     ctl.Invoke(new System.Windows.Forms.MethodInvoker(AttachCall));
                 else
                     Instance.raise_Attached();
             }
-            catch (Exception)
+            catch (Exception) when (ctl != null && !ctl.IsHandleCreated)
             {
                 Instance.raise_Attached();
             }
@@ -166,7 +167,7 @@ namespace UsbClassCpp
                 else
                     Instance.raise_Detached();
             }
-            catch (Exception)
+            catch (Exception) when (ctl != null && !ctl.IsHandleCreated)
             {
                 Instance.raise_Detached();
             }
@@ -183,7 +184,7 @@ namespace UsbClassCpp
                 else
                     Instance.raise_PowerChanged();
             }
-            catch (Exception)
+            catch (Exception) when (ctl != null && !ctl.IsHandleCreated)
             {
                 Instance.raise_PowerChanged();
             }
@@ -243,7 +244,7 @@ namespace UsbClassCpp
             Strm = createStreamingDecoder(true);
 
             // AllocHGlobal memory is not zeroed. These blocks are freed only through
-            // Dispose(true).
+            // Dispose(true) of the latest instance.
             RecvBufferBulk = (byte*)Marshal.AllocHGlobal(RECV_BULK_BUF_SIZE);
             SendBufferBulk = (byte*)Marshal.AllocHGlobal(SEND_BULK_BUF_SIZE);
 
@@ -280,13 +281,19 @@ namespace UsbClassCpp
 
         unsafe private void UninitResource()
         {
+            // An earlier instance leaves the blocks to the latest one; a second call finds them gone.
+            if (Instance != this || Ut == null)
+                return;
             Marshal.FreeHGlobal((IntPtr)SendBufferBulk);
             Marshal.FreeHGlobal((IntPtr)RecvBufferBulk);
+            SendBufferBulk = RecvBufferBulk = null;
             DecodeSignal.Close();
             if (Strm != null)
                 destroyStreamingDecoder(Strm);
             if (Ut != null)
                 destroyWdUtil(Ut);
+            Strm = null;
+            Ut = null;
         }
 
         #region "IUsbService Interface"
@@ -392,10 +399,14 @@ namespace UsbClassCpp
                 // Set flag first
                 Monitor.Enter(SyncFlags);
                 // Both flags are set before the thread starts, so the new thread begins with
-                // InStreaming true and EndOfStreaming false.
+                // InStreaming true and EndOfStreaming false. A caller that set InStreaming since
+                // the check above has started the thread already.
+                localFlagInStreaming = InStreaming;
                 InStreaming = true;
                 EndOfStreaming = false;
                 Monitor.Exit(SyncFlags);
+                if (localFlagInStreaming)
+                    return true;
 
                 StreamingThread = new Thread(new ThreadStart(SelnodorSy045Usb.ImageStreamingThreadProc));
                 StreamingThread.IsBackground = true;

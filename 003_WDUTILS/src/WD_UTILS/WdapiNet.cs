@@ -38,13 +38,15 @@ namespace WD_UTILS
 
 			*device_hanlde = device;
 			// The handle is stored before setting the interface and cleared again on a nonzero
-			// status, so a later attach is not refused.
+			// status, so a later attach is not refused; the refused device is then detached.
 			uint Status = wdu_lib_decl.WDU_SetInterface(*device_hanlde,(uint)context->ucInterfaceNum,(uint)context->ucAlternateSetting);
 			*(uint*)(((byte*)context)+16) = Status;
 			if (0 != Status)
 			{
 				*device_hanlde = IntPtr.Zero;
 				Module1.bx = DeviceStatusEnum.DS_Opened;
+				Module1.bw = false;
+				FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireDetachEvent));
 				return false;
 			}
 			else
