@@ -21,10 +21,10 @@ Public Class TAutoUpdateForm
     End Sub
 
     Private Sub tmrStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrStart.Tick
-        Dim strValbevikDownloader As String
-        Dim strValbevikDownloadTempPath As String
+        Dim strValbevikDownloaderGz As String
+        Dim strValbevikDownloaderExe As String
         Dim strDLLoadPath As String
-        Dim strPname As String
+        Dim strExeFolder As String
         Dim strArgs() As String
         Dim wc As New System.Net.WebClient()
 
@@ -48,25 +48,25 @@ Public Class TAutoUpdateForm
                 Exit Sub
             End If
 
-            strPname = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
+            strExeFolder = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
 
             Dim strTempFileFolder As String
             strTempFileFolder = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "Elnozo", "TempFiles")
             If System.IO.Directory.Exists(strTempFileFolder) = False Then
                 System.IO.Directory.CreateDirectory(strTempFileFolder)
             End If
-            strValbevikDownloader = strTempFileFolder & "\ValbevikDownloader.gz"
-            strValbevikDownloadTempPath = strPname & "\ValbevikDownloader.exe"
-            If System.IO.File.Exists(strValbevikDownloadTempPath) Then
+            strValbevikDownloaderGz = strTempFileFolder & "\ValbevikDownloader.gz"
+            strValbevikDownloaderExe = strExeFolder & "\ValbevikDownloader.exe"
+            If System.IO.File.Exists(strValbevikDownloaderExe) Then
                 Try
-                    System.IO.File.Delete(strValbevikDownloadTempPath)
+                    System.IO.File.Delete(strValbevikDownloaderExe)
                 Catch ex As Exception
 
                 End Try
             End If
 
             Try
-                wc.DownloadFile(strDLLoadPath, strValbevikDownloader)
+                wc.DownloadFile(strDLLoadPath, strValbevikDownloaderGz)
             Catch
                 Dim lngTick As Integer
 
@@ -79,7 +79,7 @@ Public Class TAutoUpdateForm
                     End If
                 End If
                 Try
-                    wc.DownloadFile(strDLLoadPath, strValbevikDownloader)
+                    wc.DownloadFile(strDLLoadPath, strValbevikDownloaderGz)
                 Catch ex2 As Exception
                     MsgBox("Update is Error" & vbCrLf & vbCrLf & ex2.Message)
                     Me.Close()
@@ -89,33 +89,32 @@ Public Class TAutoUpdateForm
 
             Dim classCp As New TCompress
 
-            Dim pby As Byte()
-            Dim Back As String
-            pby = New Byte(10239999) {}
-            Dim bySrc() As Byte = classCp.ReadFileStream(strValbevikDownloader)
-            Dim byPwd(0) As Byte
-            Back = classCp.ShuffleEX(bySrc, byPwd, False, 3)
-            If Back <> "" Then
+            Dim byDownloader As Byte()
+            Dim strError As String
+            Dim bySrc() As Byte = classCp.ReadFileStream(strValbevikDownloaderGz)
+            Dim byZipped() As Byte
+            strError = classCp.ShuffleEX(bySrc, byZipped, False, 3)
+            If strError <> "" Then
                 MsgBox("Shuffle Error")
                 classCp = Nothing
                 Me.Close()
                 Exit Sub
             End If
-            Back = classCp.GZipDecompress(byPwd, pby)
-            If Back <> "" Then
+            strError = classCp.GZipDecompress(byZipped, byDownloader)
+            If strError <> "" Then
                 MsgBox("Decompress Error")
                 classCp = Nothing
                 Me.Close()
                 Exit Sub
             End If
-            classCp.WriteFileStream(strValbevikDownloadTempPath, pby)
+            classCp.WriteFileStream(strValbevikDownloaderExe, byDownloader)
             classCp = Nothing
 
-            System.IO.File.Delete(strValbevikDownloader)
+            System.IO.File.Delete(strValbevikDownloaderGz)
 
             Dim oldPath As String
             Dim newPath As String
-            oldPath = strPname & "\WelvoVik.exe"
+            oldPath = strExeFolder & "\WelvoVik.exe"
             newPath = oldPath & Now.ToString(".yyyyMMdd")
 
             Try
@@ -125,7 +124,7 @@ Public Class TAutoUpdateForm
             End Try
 
             System.IO.File.Move(oldPath, newPath)
-            System.Diagnostics.Process.Start(strValbevikDownloadTempPath)
+            System.Diagnostics.Process.Start(strValbevikDownloaderExe)
 
             Me.Close()
         Catch ex As Exception
