@@ -23,13 +23,13 @@ Public Class TAutoUpdateForm
     Private Sub tmrStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrStart.Tick
         Dim strValbevikDownloaderGz As String
         Dim strValbevikDownloaderExe As String
-        Dim strDLLoadPath As String
+        Dim strDownloadAddress As String
         Dim strExeFolder As String
         Dim strArgs() As String
         Dim wc As New System.Net.WebClient()
 
         tmrStart.Enabled = False
-        strDLLoadPath = ""
+        strDownloadAddress = ""
 
         Try
             strArgs = System.Environment.GetCommandLineArgs()
@@ -40,10 +40,10 @@ Public Class TAutoUpdateForm
                 Exit Sub
             End If
 
-            strDLLoadPath = strArgs(1)
+            strDownloadAddress = strArgs(1)
             ' The download is run, so it comes only over HTTPS, whose certificate proves the server.
-            If Not strDLLoadPath.StartsWith("https://", StringComparison.OrdinalIgnoreCase) Then
-                MsgBox("Update is Error" & vbCrLf & vbCrLf & strDLLoadPath)
+            If Not strDownloadAddress.StartsWith("https://", StringComparison.OrdinalIgnoreCase) Then
+                MsgBox("Update is Error" & vbCrLf & vbCrLf & strDownloadAddress)
                 Me.Close()
                 Exit Sub
             End If
@@ -66,7 +66,7 @@ Public Class TAutoUpdateForm
             End If
 
             Try
-                wc.DownloadFile(strDLLoadPath, strValbevikDownloaderGz)
+                wc.DownloadFile(strDownloadAddress, strValbevikDownloaderGz)
             Catch
                 Dim lngTick As Integer
 
@@ -79,7 +79,7 @@ Public Class TAutoUpdateForm
                     End If
                 End If
                 Try
-                    wc.DownloadFile(strDLLoadPath, strValbevikDownloaderGz)
+                    wc.DownloadFile(strDownloadAddress, strValbevikDownloaderGz)
                 Catch ex2 As Exception
                     MsgBox("Update is Error" & vbCrLf & vbCrLf & ex2.Message)
                     Me.Close()
