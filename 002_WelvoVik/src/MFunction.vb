@@ -252,7 +252,7 @@ Module MFunction
         Dim I, year, month, d As Integer
         Dim s As String
         Dim st As String
-        Dim min, sec, day_w, hour, week As Integer
+        Dim min, sec, day_w, hour As Integer
 
         year = CInt(Mid(pDate, 3, 2)) : month = CInt(Mid(pDate, 6, 2)) : d = CInt(Mid(pDate, 9, 2))
         hour = CInt(Mid(pDate, 12, 2)) : min = CInt(Mid(pDate, 15, 2)) : sec = CInt(Mid(pDate, 18, 2))

@@ -99,8 +99,6 @@ Module MUpgradeSplicer
     ' 備考：
     ' 修正:
     Public Function GetFlashInfo(ByRef pModel As String, ByRef pVersion As String, ByRef pLastSectNum As Integer, ByRef pStartAddr As Integer, ByRef pEndAddr As Integer, ByRef pStatus As String) As Long
-        Dim Txstr As String, Rxstr0 As String, Rxstr1 As String
-        Dim ByRcvData(31) As Byte, ByRcvAddr(63) As Byte, ByRcvSize(63) As Byte
         Dim ret As Long
         Dim Str1 As String
         Dim TagInfo As String
@@ -869,7 +867,6 @@ ERR1:
     ' 備考：
     ' 修正:
     Public Function FuncCalcChkSum32bit(ByRef pSum32bit As String, ByRef pStatus As String) As Long
-        Dim ByChkSum(3) As Byte
         Dim tgtAddr As Long
 
         pStatus = "Calculating sums"
@@ -989,7 +986,6 @@ ERR1:
     , ByRef pModel As String _
     , ByRef pVersion As String _
     , ByVal pLanguage As String) As Long '更新処理 成否が返る
-        Dim ByRcvData(31) As Byte, ByRcvAddr(63) As Byte, ByRcvSize(63) As Byte
         Dim ret As Long
         Dim lastStr As String 'エラーメッセージを連結して処理完了を知らせる
         ' The label's current text is kept and restored only when the whole update succeeds.

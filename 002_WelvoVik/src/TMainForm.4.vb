@@ -263,7 +263,6 @@ Partial Public Class TMainForm
     Private Sub btnSaveImage_Click(ByVal sender As Object, _
                                     ByVal e As System.EventArgs) Handles btnSaveImage01.Click, btnSaveImage02.Click, btnSaveImage03.Click, btnSaveImage04.Click, btnSaveImage05.Click, btnSaveImage06.Click, btnSaveImage07.Click, btnSaveImage08.Click
 
-        Dim FBD As New FolderBrowserDialog
         Dim SFD As New SaveFileDialog
         Dim btnSender As Button = CType(sender, Button)
         Dim nTag As Integer = CInt(btnSender.Tag)
@@ -291,7 +290,6 @@ Partial Public Class TMainForm
     Private Sub btnSaveImageY_Click(ByVal sender As Object, _
                                     ByVal e As System.EventArgs) Handles btnSaveImageY01.Click, btnSaveImageY02.Click, btnSaveImageY03.Click, btnSaveImageY04.Click, btnSaveImageY05.Click, btnSaveImageY06.Click, btnSaveImageY07.Click, btnSaveImageY08.Click
 
-        Dim FBD As New FolderBrowserDialog
         Dim SFD As New SaveFileDialog
         Dim btnSender As Button = CType(sender, Button)
         Dim nTag As Integer = CInt(btnSender.Tag)

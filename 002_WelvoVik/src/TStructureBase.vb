@@ -290,11 +290,9 @@ Public Class TStructureBase
     Public Overridable Function StructItemToGrid(ByRef pStructGrid As C1FlexGrid, ByVal pUser As Boolean) As Boolean
         Dim colcnt As Int32
         Dim cnt1 As Integer, cnt2 As Integer
-        Dim styNormal As CellStyle
         Dim styDate As CellStyle, styDateTime As CellStyle
         Dim style1 As CellStyle, style2 As CellStyle, style3 As CellStyle, style0 As CellStyle
         Dim styNUD As CellStyle
-        Dim styEnum As CellStyle
         Dim grdRow As Integer
         Dim iArray As Integer
         Dim wFlg As Boolean = True
@@ -1102,7 +1100,6 @@ Public Class TStructureBase
         Dim wName As String, wField As String, wType As String
         Dim wSeqArray() As Integer = New Integer(0) {}
         Dim wSeqIndex As Integer = -1
-        Dim structCnt As Integer = 0
         Dim stCnt As Integer
         Dim wFlg As Boolean = True
         Try
@@ -1397,7 +1394,6 @@ moji_err:
         Next
     End Sub
     Public Function ShowData(ByRef pFrexGrid As C1FlexGrid, ByVal pUser As Boolean, ByVal pClear As Boolean) As Boolean
-        Dim wRtn As Boolean
         mUpdateItem = False
         Call ResetGridStyle(pFrexGrid, mTitleWidth, mUnitWidth, mItemWidth)
         ' With pClear the grid is only reset and the result stays False.
@@ -1585,7 +1581,6 @@ moji_err:
     End Function
     Public Function ResetInitialValue(ByVal pClass As String, ByVal pItemMax As Integer) As Boolean
         Dim cnt1 As Integer, cnt2 As Integer, cnt3 As Integer, colX As Integer
-        Dim gritem(,) As Boolean
         Dim iniName As String
         Dim colY As Integer
         Try
@@ -1630,7 +1625,7 @@ moji_err:
         End Try
     End Function
     Public Function ValueToText(ByVal pRow As Integer, ByVal pCol As Integer) As String
-        Dim structItem As Integer, index As Integer
+        Dim structItem As Integer
         Dim aryCnt As Integer
         Dim wRelativity As Integer
         Dim colmode As Integer = mColMode(pCol - 3)
