@@ -617,9 +617,9 @@ Module MUpgradeSplicer
         End Select
 
         strInfo = ""
-        Dim mmmm As Long
-        For mmmm = 0 To Num - 1
-            strInfo = strInfo & Chr(RxData(mmmm))
+        Dim i As Long
+        For i = 0 To Num - 1
+            strInfo = strInfo & Chr(RxData(i))
         Next
         Return (0)
     End Function

@@ -16,14 +16,14 @@ Partial Public Class TMainForm
     '------------------------------------------------------------
     Private Sub btnReadExcelSetting_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReadExcelSetting.Click
         Dim cflFlags As C1.Win.C1FlexGrid.FileFlags
-        Dim strOpenFileDialog As New OpenFileDialog
+        Dim OFD As New OpenFileDialog
 
         Dim csmSheetNames() As String
         Dim bRead As Boolean
         Dim nModel As Integer
         Dim strMsg As String
 
-        With strOpenFileDialog
+        With OFD
             .FilterIndex = 2
             .Title = "Open Setting File"
             .RestoreDirectory = True
@@ -44,16 +44,16 @@ Partial Public Class TMainForm
         '------------------------------------------------------------
         'Formatファイルを読み込む
         '------------------------------------------------------------
-        csmSheetNames = fgrSpliceMode.LoadExcelSheetNames(strOpenFileDialog.FileName)
+        csmSheetNames = fgrSpliceMode.LoadExcelSheetNames(OFD.FileName)
 
         ' IncludeFixedCells loads the header cells too, so grid indices match sheet cells, e.g.
         ' the model name read from row 0, column 3 of Utility.
         cflFlags = C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells
 
         '各ワークシートのロード
-        fgrSpliceMode.LoadExcel(strOpenFileDialog.FileName, "SpliceMode", cflFlags)
-        fgrUtility.LoadExcel(strOpenFileDialog.FileName, "Utility", cflFlags)
-        fgrHeaterMode.LoadExcel(strOpenFileDialog.FileName, "HeaterMode", cflFlags)
+        fgrSpliceMode.LoadExcel(OFD.FileName, "SpliceMode", cflFlags)
+        fgrUtility.LoadExcel(OFD.FileName, "Utility", cflFlags)
+        fgrHeaterMode.LoadExcel(OFD.FileName, "HeaterMode", cflFlags)
 
         '------------------------------------------------------------
         'Memoryシートの有無確認→あればそのシートを読む
@@ -62,7 +62,7 @@ Partial Public Class TMainForm
         ' The Memory1 sheet is optional. A failed load marks it absent, so the memory grid is
         ' cleared below instead of parsed.
         Try
-            fgrMemory.LoadExcel(strOpenFileDialog.FileName, "Memory1", cflFlags)
+            fgrMemory.LoadExcel(OFD.FileName, "Memory1", cflFlags)
         Catch
             bRead = False
         End Try
@@ -212,18 +212,18 @@ Partial Public Class TMainForm
 #Region "-- 以下更新範囲確認時に使用する  --"
 
     Private Sub fgrUtility_AfterEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgrUtility.AfterEdit
-        Dim arstColCount As Integer
-        Dim arstRowIndex As Integer
+        Dim nModel As Integer
+        Dim nIndex As Integer
         Dim strDate As String
 
         mMSU.GridAfterEdit(fgrUtility, e)
 
         ' Grid data columns start at 3: col - 3 indexes the struct's column, and mStructIndex maps
         ' the grid row to the check item.
-        arstColCount = mMSU.mColMode(fgrUtility.Col - 3)
-        arstRowIndex = mMSU.mStructIndex(fgrUtility.Col - 3, fgrUtility.Row)
+        nModel = mMSU.mColMode(fgrUtility.Col - 3)
+        nIndex = mMSU.mStructIndex(fgrUtility.Col - 3, fgrUtility.Row)
 
-        If mMSU.mcCheckItem(arstRowIndex).Model(arstColCount).Title = "Password Boot Lock From" Then
+        If mMSU.mcCheckItem(nIndex).Model(nModel).Title = "Password Boot Lock From" Then
             strDate = fgrUtility.Item(e.Row, e.Col)
             ' The dates compare as strings, which matches date order only in the yyyy/MM/dd form.
             ' Any earlier value, including an empty cell, is shown as OFF.
@@ -250,7 +250,7 @@ Partial Public Class TMainForm
     ''' <summary>
     ''' Serves only as the abort callback that GetThumbnailImage requires; it never asks to abort.
     ''' </summary>
-    Public Shared Function dummy() As Boolean
+    Public Shared Function ThumbnailCallback() As Boolean
         Return False
     End Function
 
@@ -280,7 +280,7 @@ Partial Public Class TMainForm
         ' The thumbnail is always 240 x 320 and written as JPEG, whatever extension is typed. The
         ' Tag is the 1-based image slot.
         Dim ThumbnailImage As Image = pbxImageX(nTag - 1).Image.GetThumbnailImage(240, 320, _
-                                                                         New Image.GetThumbnailImageAbort(AddressOf dummy), System.IntPtr.Zero)
+                                                                         New Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback), System.IntPtr.Zero)
         'Save the thumbnail image in a jpg file.
         ThumbnailImage.Save(SFD.FileName, Imaging.ImageFormat.Jpeg)
         ThumbnailImage.Dispose()
@@ -305,7 +305,7 @@ Partial Public Class TMainForm
         If SFD.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         Dim ThumbnailImage As Image = pbxImageY(nTag - 1).Image.GetThumbnailImage(240, 320, _
-                                                                         New Image.GetThumbnailImageAbort(AddressOf dummy), System.IntPtr.Zero)
+                                                                         New Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback), System.IntPtr.Zero)
         'Save the thumbnail image in a jpg file.
         ThumbnailImage.Save(SFD.FileName, Imaging.ImageFormat.Jpeg)
         ThumbnailImage.Dispose()
@@ -434,7 +434,7 @@ Partial Public Class TMainForm
         Dim strDate As String
         Dim SFD As New SaveFileDialog
         Dim nTag As Integer
-        Dim nAryB() As Byte
+        Dim aryPacked() As Byte
         Dim strIniKey As String
         Dim strFolder As String
         'バージョン確認
@@ -508,8 +508,8 @@ Partial Public Class TMainForm
             cGzip = Nothing
             Exit Sub
         End If
-        ReDim nAryB(0)
-        strW = cGzip.ShuffleEX(buff, nAryB, True, 3)
+        ReDim aryPacked(0)
+        strW = cGzip.ShuffleEX(buff, aryPacked, True, 3)
         If strW <> "" Then
             MsgBox(mMSG.Message(36), MsgBoxStyle.Critical)
             cGzip = Nothing
@@ -517,7 +517,7 @@ Partial Public Class TMainForm
         End If
         cGzip = Nothing
 
-        If Not MSplicerFunc.SplicerFileCheck(True, nAryB) Then
+        If Not MSplicerFunc.SplicerFileCheck(True, aryPacked) Then
             Me.Cursor = Cursors.Default
             MsgBox(mMSG.Message(36), MsgBoxStyle.Critical)
             cGzip = Nothing
@@ -530,7 +530,7 @@ Partial Public Class TMainForm
         '=======================================================================
         Using BW As New BinaryWriter(New FileStream(SFD.FileName, FileMode.Create))
             ' FileMode.Create replaces any existing file of the same name.
-            BW.Write(nAryB)
+            BW.Write(aryPacked)
             BW.Close()
         End Using
         '参照日付情報をiniファイルに書き込む

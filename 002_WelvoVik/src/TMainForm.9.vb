@@ -115,7 +115,7 @@ Partial Public Class TMainForm
         Dim SFD As New SaveFileDialog
         Dim cGzip As New TCompress
         Dim buff() As Byte = Nothing
-        Dim nAryB() As Byte = Nothing
+        Dim aryPacked() As Byte = Nothing
 
         With SFD
             .FileName = mModelName(mDataSpliceModel) & ".dat"
@@ -134,13 +134,13 @@ Partial Public Class TMainForm
             For Each st As TStructureBase In New TStructureBase() {mMSS, mMSU, mMSH}
                 ms.Write(st.mBuffer, 0, st.mBufferSize)
             Next
-            If cGzip.GZipCompress(ms.ToArray(), buff) <> "" OrElse cGzip.ShuffleEX(buff, nAryB, True, 3) <> "" OrElse _
-               Not MSplicerFunc.SplicerFileCheck(True, nAryB) Then
+            If cGzip.GZipCompress(ms.ToArray(), buff) <> "" OrElse cGzip.ShuffleEX(buff, aryPacked, True, 3) <> "" OrElse _
+               Not MSplicerFunc.SplicerFileCheck(True, aryPacked) Then
                 MsgBox(mMSG.Message(18), MsgBoxStyle.Critical)
                 Exit Sub
             End If
         End Using
-        File.WriteAllBytes(SFD.FileName, nAryB)
+        File.WriteAllBytes(SFD.FileName, aryPacked)
         MsgBox(mMSG.Message(7), MsgBoxStyle.Information)
     End Sub
 
