@@ -25,12 +25,12 @@ Module MUpgradeSplicer
     ''' 4194303 is CNST_ROM_SIZE - 1, the last index of UpgWrtData and UpgRdData. Loaded records
     ''' with addresses above it are skipped.
     ''' </summary>
-    Public Const CNST_ROM_END As Double = 4194303             '終了アドレス
+    Public Const CNST_ROM_END As Double = CNST_ROM_SIZE - 1     '終了アドレス
     ''' <summary>
     ''' 3866624 is 59 * 65536, so this is the last byte of sector 58, the FPGA last sector.
     ''' </summary>
     Public Const CNST_ROM_END_FPGA As Integer = 3866624 - 1   '終了アドレス  FPGA搭載Ver.
-    Public Const CNST_ROM_END_GA As Double = 4194304 - 1      '終了アドレス  GA搭載Ver.
+    Public Const CNST_ROM_END_GA As Double = CNST_ROM_SIZE - 1  '終了アドレス  GA搭載Ver.
     ''' <summary>
     ''' The model and version fields sit 48 and 32 bytes before the FPGA end address. Each is read
     ''' as 16 bytes from the loaded image.
@@ -153,12 +153,12 @@ Module MUpgradeSplicer
             pLastSectNum = CNST_LAST_SECT_NUM_FPGA  '58
             ' Both variants start at sector 1 (0x10000). Sector 0 is never erased or written by
             ' UpgradeFirmware.
-            pStartAddr = 65536                      '0x1_0000
+            pStartAddr = CNST_SECT_SIZE             '0x1_0000
             pEndAddr = CNST_ROM_END_FPGA            '3866623
         ElseIf Str1 = "1" Then
             'GA搭載Ver.
             pLastSectNum = CNST_LAST_SECT_NUM_GA  '70
-            pStartAddr = 65536                    '0x1_0000
+            pStartAddr = CNST_SECT_SIZE           '0x1_0000
             pEndAddr = CNST_ROM_END_GA            '4194303
         Else
             pStatus = "Tag Info Error."
@@ -479,7 +479,7 @@ Module MUpgradeSplicer
         End If
 
         'BOOT応答(RES)...(データ受信失敗=1)
-        dwError = UsbSrvReceive(RxData, UBound(RxData) + 1, 1000)
+        dwError = UsbSrvReceive(RxData, UBound(RxData) + 1, TRANSFER_TIMEOUT)
         If dwError Then
             FuncChangeUpgrade = 1
             Exit Function

@@ -728,15 +728,15 @@ Partial Public Class TMainForm
             ' key appends the first and last 1-based record numbers as four digits. For 450
             ' records the pages are 00010200, 02010400 and 04010450, and the last page is 50 * 478
             ' = 23900 bytes long.
-            If 200 * nPageNO < nCount Then
+            If MEMORY_PAGE * nPageNO < nCount Then
                 strKey = MSplicerFunc.GetKeyName(11)
 
-                If 200 * (nPageNO + 1) < nCount Then
-                    strKey = strKey & (200 * nPageNO + 1).ToString("0000") & (200 * (nPageNO + 1)).ToString("0000")
+                If MEMORY_PAGE * (nPageNO + 1) < nCount Then
+                    strKey = strKey & (MEMORY_PAGE * nPageNO + 1).ToString("0000") & (MEMORY_PAGE * (nPageNO + 1)).ToString("0000")
                     nLength = aryBuff.Length
                 Else
-                    strKey = strKey & (200 * nPageNO + 1).ToString("0000") & nCount.ToString("0000")
-                    nLength = (nCount - (200 * nPageNO)) * 478
+                    strKey = strKey & (MEMORY_PAGE * nPageNO + 1).ToString("0000") & nCount.ToString("0000")
+                    nLength = (nCount - (MEMORY_PAGE * nPageNO)) * 478
                 End If
                 If MSplicerFunc.GetMSM(strKey, aryBuff, nLength) Then
                     Me.Cursor = Cursors.Default
