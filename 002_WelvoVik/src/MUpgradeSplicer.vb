@@ -657,9 +657,8 @@ Module MUpgradeSplicer
 
         'データを全て初期化する。
         Dim TgtAddr As Long
-        Dim du As Long
         For i = 1 To pProgressBar.Maximum
-            du = Func_Sector_Info(i, StartAddr, EndAddr, SectSize)
+            Func_Sector_Info(i, StartAddr, EndAddr, SectSize)
             For TgtAddr = StartAddr To EndAddr
                 UpgWrtData(TgtAddr) = 255
                 UpgRdData(TgtAddr) = 255

@@ -378,20 +378,18 @@ Module MUsbSplicer
             nsmgr As XmlNamespaceManager
         Dim i, n As Integer
         Dim modelname As String
-        Dim tmpstr As String
 
         ' Returns False with no network, even when pUpdateInfomation names a local file.
         If NetworkInterface.GetIsNetworkAvailable = False Then
             Return False
         End If
 
-        tmpstr = pUpdateInfomation
         Try
             nsmgr = New XmlNamespaceManager(doc.NameTable)
             ' External resources referenced by the XML, such as DTDs or entities, are not
             ' resolved.
             doc.XmlResolver = Nothing
-            doc.Load(tmpstr)
+            doc.Load(pUpdateInfomation)
             nsmgr.AddNamespace("mk", "elnozo")
 
             n = 0
