@@ -1084,10 +1084,10 @@ Partial Class TMainForm
         '
         Me.pbxMS25.BackColor = System.Drawing.Color.Black
         Me.pbxMS25.ContextMenuStrip = Me.cmnBitmap
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
-        InitializeComponentPart6()
+        InitializeMonitorAndMemory()
+        InitializeMemoryAndSettings()
+        InitializeSettingsAndErrorReport()
+        InitializeErrorReportAndUpgrade()
+        InitializeMenusTimersAndStatusBar()
     End Sub
 End Class

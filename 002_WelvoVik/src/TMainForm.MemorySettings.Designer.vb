@@ -2,7 +2,7 @@ Partial Class TMainForm
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart3()
+    Private Sub InitializeMemoryAndSettings()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(TMainForm))
         Me.Button22.Size = New System.Drawing.Size(150, 30)
         Me.Button22.TabIndex = 91

@@ -3,7 +3,7 @@ Partial Public Class TMainForm
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart4()
+    Private Sub InitializeSettingsAndErrorReport()
         '
         'tpgSystemData
         '

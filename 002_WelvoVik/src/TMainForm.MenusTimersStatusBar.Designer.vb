@@ -12,7 +12,7 @@ Partial Public Class TMainForm
     '注意: 以下のプロシージャは Windows フォーム デザイナで必要です。
     'Windows フォーム デザイナを使用して変更できます。  
     'コード エディタを使って変更しないでください。
-    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart6()
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeMenusTimersAndStatusBar()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(TMainForm))
         '
         'ContextMenuStrip4

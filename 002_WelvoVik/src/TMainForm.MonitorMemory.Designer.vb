@@ -5,7 +5,7 @@ Partial Public Class TMainForm
     'Windows フォーム デザイナを使用して変更してください。  
     'コード エディタを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart2()
+    Private Sub InitializeMonitorAndMemory()
 
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(TMainForm))
         '

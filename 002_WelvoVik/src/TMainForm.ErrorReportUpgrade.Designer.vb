@@ -11,7 +11,7 @@ Partial Public Class TMainForm
     End Sub
 
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart5()
+    Private Sub InitializeErrorReportAndUpgrade()
         Me.Panel16.Size = New System.Drawing.Size(300, 400)
         Me.Panel16.TabIndex = 28
         '
