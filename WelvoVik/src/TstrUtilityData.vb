@@ -4,7 +4,7 @@ Imports System.ComponentModel
 Imports System.Drawing
 #End Region
 
-#Region " TstructUtilityData "
+#Region " TstrUtilityData "
 Public Class TstrUtilityData
   Inherits TStructureBase
   Private mCheckItem() As TStructureBase.strctCheckItem
@@ -85,7 +85,7 @@ Public Class TstrUtilityData
 End Class
 #End Region
 
-#Region " TTabPaveManager"
+#Region " TTabPageManager "
 Public Class TTabPageManager
   Private Class TabPageInfo
     Public Sub New(ByVal page As TabPage, ByVal v As Boolean)
