@@ -28,12 +28,12 @@ namespace WD_UTILS
     }
 
     /// <summary>Driver state shared by the callbacks and the transfers.</summary>
-    internal static class Module1
+    internal static class DriverState
     {
-        public static volatile DeviceStatusEnum bx = DeviceStatusEnum.DS_Closed;
-        public static volatile bool bw;
-        public static uint cb;
-        public static uint cc;
+        public static volatile DeviceStatusEnum DeviceStatus = DeviceStatusEnum.DS_Closed;
+        public static volatile bool DeviceAttached;
+        public static uint ReceivedBytes;
+        public static uint TransmittedBytes;
     }
 
     unsafe partial class WdapiNet
@@ -73,8 +73,8 @@ namespace WD_UTILS
                 pfPowerChange = PowerChange,
                 pUserData = (IntPtr)Context
             };
-            Module1.bx = DeviceStatusEnum.DS_Opened;
-            Module1.cb = Module1.cc = 0;
+            DriverState.DeviceStatus = DeviceStatusEnum.DS_Opened;
+            DriverState.ReceivedBytes = DriverState.TransmittedBytes = 0;
             uint status = wdu_lib_decl.WDU_Init(out hDriver, MatchTable, (uint)MatchTable.Length, ref EventTable);
             Context->hDriver = hDriver;
             return status;
@@ -88,7 +88,7 @@ namespace WD_UTILS
             if (Context != null)
                 Marshal.FreeHGlobal((IntPtr)Context);
             Context = null;
-            Module1.bx = DeviceStatusEnum.DS_Closed;
+            DriverState.DeviceStatus = DeviceStatusEnum.DS_Closed;
             if (FormSynchronizer != null)
                 FormSynchronizer.Dispose();
         }
@@ -134,7 +134,7 @@ namespace WD_UTILS
             uint status = wdu_lib_decl.WDU_TransferBulk(DeviceHandle, pipe, true, buf, size, out got, timeout);
             for (uint i = got; i < size; i++)
                 buf[i] = 0;
-            Module1.cb += got;
+            DriverState.ReceivedBytes += got;
             return status;
         }
 
@@ -163,16 +163,16 @@ namespace WD_UTILS
                 return wdu_lib_decl.WD_DEVICE_NOT_FOUND;
             uint sent;
             uint status = wdu_lib_decl.WDU_TransferBulk(DeviceHandle, WRITE_PIPE, false, (byte*)buf, size, out sent, timeout);
-            Module1.cc += sent;
+            DriverState.TransmittedBytes += sent;
             return status;
         }
 
         /// <summary>Finishes opening an attached device: 0 once it is ready for transfers.</summary>
         public virtual int StartBulkRead()
         {
-            if (DeviceHandle != IntPtr.Zero && Module1.bx == DeviceStatusEnum.DS_Openning)
-                Module1.bx = DeviceStatusEnum.DS_READY;
-            return Module1.bx == DeviceStatusEnum.DS_READY ? 0 : -1;
+            if (DeviceHandle != IntPtr.Zero && DriverState.DeviceStatus == DeviceStatusEnum.DS_Openning)
+                DriverState.DeviceStatus = DeviceStatusEnum.DS_READY;
+            return DriverState.DeviceStatus == DeviceStatusEnum.DS_READY ? 0 : -1;
         }
     }
 }

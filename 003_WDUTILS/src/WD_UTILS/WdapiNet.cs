@@ -27,11 +27,11 @@ namespace WD_UTILS
 			// refused.
 			if (*device_hanlde != IntPtr.Zero)
 			{
-				Module1.bx = DeviceStatusEnum.DS_Opened;//"Device is in use"
+				DriverState.DeviceStatus = DeviceStatusEnum.DS_Opened;//"Device is in use"
 				return false;
 			}
 
-			Module1.bw = true;
+			DriverState.DeviceAttached = true;
 			// Invoke blocks until the attach event has run on the form thread; FormSynchronizer
 			// must be non-null before any callback arrives.
 			FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireAttachEvent));
@@ -44,14 +44,14 @@ namespace WD_UTILS
 			if (0 != Status)
 			{
 				*device_hanlde = IntPtr.Zero;
-				Module1.bx = DeviceStatusEnum.DS_Opened;
-				Module1.bw = false;
+				DriverState.DeviceStatus = DeviceStatusEnum.DS_Opened;
+				DriverState.DeviceAttached = false;
 				FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireDetachEvent));
 				return false;
 			}
 			else
 			{
-				Module1.bx = DeviceStatusEnum.DS_Openning;
+				DriverState.DeviceStatus = DeviceStatusEnum.DS_Openning;
 				// Returns true only when the interface was set.
 				return true;
 			}
@@ -60,19 +60,19 @@ namespace WD_UTILS
 		unsafe private static void DeviceDetach(IntPtr device, IntPtr pdevctx)
 		{
 			void* context = pdevctx.ToPointer();
-			Module1.bw = false;
+			DriverState.DeviceAttached = false;
 
 			// The detach event runs on the form thread before the status is reset and the handle
 			// is cleared.
 			FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireDetachEvent));
-			Module1.bx = DeviceStatusEnum.DS_Opened;
+			DriverState.DeviceStatus = DeviceStatusEnum.DS_Opened;
 			*(IntPtr*)(((byte*)context)+8) = IntPtr.Zero;
 		}
 
 		[return: MarshalAs(UnmanagedType.U1)]
 		private static bool PowerChange(IntPtr device, int powerState, IntPtr pdevctx)
 		{
-			Module1.bw = false;
+			DriverState.DeviceAttached = false;
 
 			// A power change clears the attached flag and raises the detach event.
 			FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireDetachEvent));
@@ -84,14 +84,10 @@ namespace WD_UTILS
 			return (int)wdapi_dotnet.wdu_lib_decl.WDU_SetInterface(device, interfaceNum, alternateSetting);
 		}
 
-		private void ff()
-		{
-		}
-
 		/// <returns>DeviceStatusEnum</returns>
 		public virtual DeviceStatusEnum GetDeviceStatus()
 		{
-			return Module1.bx;
+			return DriverState.DeviceStatus;
 		}
 
 		public virtual short GetCurrentPage()
@@ -111,12 +107,12 @@ namespace WD_UTILS
 
 		public virtual uint GetTransmitBytes()
 		{
-			return Module1.cc;
+			return DriverState.TransmittedBytes;
 		}
 
 		public virtual uint GetReceiveBytes()
 		{
-			return Module1.cb;
+			return DriverState.ReceivedBytes;
 		}
 
 		/// <summary>
@@ -126,7 +122,7 @@ namespace WD_UTILS
 		private volatile short CurrentPage;
 		private volatile sbyte BreakSignal;
 
-		#region ILEgM[SLL
+		#region IDisposable
 
 		protected virtual void Dispose([MarshalAs(UnmanagedType.U1)]
 		bool t)
