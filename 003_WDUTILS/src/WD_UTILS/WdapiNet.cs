@@ -21,11 +21,10 @@ namespace WD_UTILS
 			WDU_DEVICE* deviceInfo, IntPtr pdevctx)
 		{
 			DEVICE_CONTEXT* context = (DEVICE_CONTEXT*)pdevctx.ToPointer();
-			IntPtr* device_hanlde = (IntPtr*)&context->hDev;			
 
 			// A nonzero handle means this context already holds a device, so a second attach is
 			// refused.
-			if (*device_hanlde != IntPtr.Zero)
+			if (context->hDev != IntPtr.Zero)
 			{
 				DriverState.DeviceStatus = DeviceStatusEnum.DS_Opened;//"Device is in use"
 				return false;
@@ -36,14 +35,14 @@ namespace WD_UTILS
 			// must be non-null before any callback arrives.
 			FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireAttachEvent));
 
-			*device_hanlde = device;
+			context->hDev = device;
 			// The handle is stored before setting the interface and cleared again on a nonzero
 			// status, so a later attach is not refused; the refused device is then detached.
-			uint Status = wdu_lib_decl.WDU_SetInterface(*device_hanlde,(uint)context->ucInterfaceNum,(uint)context->ucAlternateSetting);
-			*(uint*)(((byte*)context)+16) = Status;
+			uint Status = wdu_lib_decl.WDU_SetInterface(context->hDev, context->ucInterfaceNum, context->ucAlternateSetting);
+			context->dwStatus = Status;
 			if (0 != Status)
 			{
-				*device_hanlde = IntPtr.Zero;
+				context->hDev = IntPtr.Zero;
 				DriverState.DeviceStatus = DeviceStatusEnum.DS_Opened;
 				DriverState.DeviceAttached = false;
 				FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireDetachEvent));
@@ -59,14 +58,14 @@ namespace WD_UTILS
 
 		unsafe private static void DeviceDetach(IntPtr device, IntPtr pdevctx)
 		{
-			void* context = pdevctx.ToPointer();
+			DEVICE_CONTEXT* context = (DEVICE_CONTEXT*)pdevctx.ToPointer();
 			DriverState.DeviceAttached = false;
 
 			// The detach event runs on the form thread before the status is reset and the handle
 			// is cleared.
 			FormSynchronizer.Invoke(new MethodInvoker(UsbClassCpp.SelnodorSy045Usb.FireDetachEvent));
 			DriverState.DeviceStatus = DeviceStatusEnum.DS_Opened;
-			*(IntPtr*)(((byte*)context)+8) = IntPtr.Zero;
+			context->hDev = IntPtr.Zero;
 		}
 
 		[return: MarshalAs(UnmanagedType.U1)]
