@@ -54,17 +54,17 @@ namespace UsbClassCpp
 
         private static void AttachCall()
         {
-            Instance.raise_Attached();
+            Instance.OnAttached();
         }
 
         private static void DetachCall()
         {
-            Instance.raise_Detached();
+            Instance.OnDetached();
         }
 
         private static void PowerChangeCall()
         {
-            Instance.raise_PowerChanged();
+            Instance.OnPowerChanged();
         }
 
         #endregion
@@ -73,7 +73,7 @@ namespace UsbClassCpp
 
         public virtual event UsbSimpleEventHandler Attached;
 
-        protected virtual void raise_Attached()
+        protected virtual void OnAttached()
         {
             // Copying the delegate to a local means an unsubscribe between the null check and the
             // call cannot make the call hit null.
@@ -84,7 +84,7 @@ namespace UsbClassCpp
 
         public virtual event UsbSimpleEventHandler Detached;
 
-        protected virtual void raise_Detached()
+        protected virtual void OnDetached()
         {
             UsbSimpleEventHandler handler = Detached;
             if (handler != null)
@@ -93,7 +93,7 @@ namespace UsbClassCpp
 
         public virtual event UsbSimpleEventHandler PowerChanged;
 
-        protected virtual void raise_PowerChanged()
+        protected virtual void OnPowerChanged()
         {
             UsbSimpleEventHandler handler = PowerChanged;
             if (handler != null)
@@ -102,7 +102,7 @@ namespace UsbClassCpp
 
         public virtual event UsbSimpleEventHandler StreamingTerminated;
 
-        protected virtual void raise_StreamingTerminated()
+        protected virtual void OnStreamingTerminated()
         {
             UsbSimpleEventHandler handler = StreamingTerminated;
             if (handler != null)
@@ -111,7 +111,7 @@ namespace UsbClassCpp
 
         public virtual event ImageReceivedEventHandler ImageReceived;
 
-        protected virtual void raise_ImageReceived(Bitmap bmp)
+        protected virtual void OnImageReceived(Bitmap bmp)
         {
             ImageReceivedEventHandler handler = ImageReceived;
             if (handler != null)
@@ -148,11 +148,11 @@ namespace UsbClassCpp
                 if (ctl != null)
                     ctl.Invoke(new System.Windows.Forms.MethodInvoker(AttachCall));
                 else
-                    Instance.raise_Attached();
+                    Instance.OnAttached();
             }
             catch (Exception) when (ctl != null && !ctl.IsHandleCreated)
             {
-                Instance.raise_Attached();
+                Instance.OnAttached();
             }
         }
 
@@ -165,11 +165,11 @@ namespace UsbClassCpp
                 if (ctl != null)
                     ctl.Invoke(new System.Windows.Forms.MethodInvoker(DetachCall));
                 else
-                    Instance.raise_Detached();
+                    Instance.OnDetached();
             }
             catch (Exception) when (ctl != null && !ctl.IsHandleCreated)
             {
-                Instance.raise_Detached();
+                Instance.OnDetached();
             }
         }
 
@@ -182,11 +182,11 @@ namespace UsbClassCpp
                 if (ctl != null)
                     ctl.Invoke(new System.Windows.Forms.MethodInvoker(PowerChangeCall));
                 else
-                    Instance.raise_PowerChanged();
+                    Instance.OnPowerChanged();
             }
             catch (Exception) when (ctl != null && !ctl.IsHandleCreated)
             {
-                Instance.raise_PowerChanged();
+                Instance.OnPowerChanged();
             }
         }
 
@@ -233,7 +233,7 @@ namespace UsbClassCpp
 
         private static void FireImageReceivedEvent(Bitmap bmp)
         {
-            Instance.raise_ImageReceived(bmp);
+            Instance.OnImageReceived(bmp);
         }
 
         #endregion
