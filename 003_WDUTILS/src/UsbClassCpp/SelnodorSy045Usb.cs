@@ -15,11 +15,11 @@ namespace UsbClassCpp
         /// <summary>
         /// Equals WIDTH_PIXELS times HEIGHT_PIXELS, 320 × 240 = 76800.
         /// </summary>
-        private static int TOTAL_PIXELS = 76800;
+        private static int TOTAL_PIXELS = WIDTH_PIXELS * HEIGHT_PIXELS;
         /// <summary>
         /// Equals TOTAL_PIXELS times 8, 76800 × 8 = 614400.
         /// </summary>
-        private static int RECV_BULK_BUF_SIZE = 614400;
+        private static int RECV_BULK_BUF_SIZE = TOTAL_PIXELS * 8;
         private static int SEND_BULK_BUF_SIZE = 614400;
 
         private static IntPtr Handle;
