@@ -89,10 +89,10 @@ Public Class TAutoUpdateForm
 
             Dim classCp As New TCompress
 
-            Dim byDownloader As Byte()
+            Dim byDownloader As Byte() = Nothing
             Dim strError As String
             Dim bySrc() As Byte = classCp.ReadFileStream(strValbevikDownloaderGz)
-            Dim byZipped() As Byte
+            Dim byZipped() As Byte = Nothing
             strError = classCp.ShuffleEX(bySrc, byZipped, False, 3)
             If strError <> "" Then
                 MsgBox("Shuffle Error")
