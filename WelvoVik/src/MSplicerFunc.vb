@@ -90,7 +90,7 @@ Module MSplicerFunc
         Else
             ' A buffer without the header, or with nothing after it, is left unchanged and still
             ' returns True, so plain files pass through.
-            If WLength > 5 AndAlso pBuffer(0) = &H46 And pBuffer(1) = &H53 And pBuffer(2) = &H4D And pBuffer(3) = &H44 And pBuffer(4) = &H43 Then
+            If WLength > 5 AndAlso pBuffer(0) = &H46 AndAlso pBuffer(1) = &H53 AndAlso pBuffer(2) = &H4D AndAlso pBuffer(3) = &H44 AndAlso pBuffer(4) = &H43 Then
                 ReDim WBuff(WLength - 1 - 5)
                 Array.Copy(pBuffer, 5, WBuff, 0, WLength - 5)
                 ' Unscrambling uses the same library call as scrambling, on the bytes after

@@ -75,6 +75,12 @@ Public Class SettingsTests
             Assert.StartsWith("FSMDC", Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(mSplicer.Folder, "settings.dat")), 0, 5))
             mForm.fgrSpliceMode(3, 4) = "Changed"
             mForm.fgrUtility(4, 4) = "9"
+            File.WriteAllBytes(Path.Combine(mSplicer.Folder, "empty.dat"), {})
+            Using answers As New Dialogs("empty.dat", "OK")
+                mForm.btnReadSetting.PerformClick()
+                Assert.Equal({"Data read error"}, answers.Messages.ToArray())
+            End Using
+            Assert.Equal({"Changed", "9"}, {CStr(mForm.fgrSpliceMode(3, 4)), CStr(mForm.fgrUtility(4, 4))})
             Using New Dialogs("settings.dat")
                 mForm.btnReadSetting.PerformClick()
             End Using
